@@ -1,0 +1,63 @@
+Partial Class FormCombustionAnalysis
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ChartRawVsTime As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents ChartPressureVsVolume As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents ChartPressureVsCrankAngle As System.Windows.Forms.DataVisualization.Charting.Chart
+
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SplitContainerUpDown As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainerLeftRight As System.Windows.Forms.SplitContainer
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents StatusStripSystemStatus As StatusStrip
+    Friend WithEvents ToolStripStatusLabelStatus As ToolStripStatusLabel
+    Friend WithEvents ToolStripProgressBarProgress As ToolStripProgressBar
+    Friend WithEvents ToolStripStatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabelVersion As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents TableLayoutPanelUserControlMain As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel7 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel8 As TableLayoutPanel
+    Friend WithEvents ButtonOpenFile As Button
+    Friend WithEvents TextBoxTestDescription As TextBox
+    Friend WithEvents LabelTestDescription As Label
+    Friend WithEvents TextBoxSaveDataFilePath As TextBox
+    Friend WithEvents LabelOutputFile As Label
+    Friend WithEvents ButtonSelectFileAndSave As Button
+    Friend WithEvents ButtonSave As Button
+    Friend WithEvents LabelFile As Label
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As TableLayoutPanel
+    Friend WithEvents LabelSOI As Label
+    Friend WithEvents LabelImep As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents LabelPeakPressure As Label
+    Friend WithEvents ButtonAnalysis As Button
+    Friend WithEvents TextBoxCoefficientOfVariationInImep As TextBox
+    Friend WithEvents ButtonPV As Button
+    Friend WithEvents TextBoxImep As TextBox
+    Friend WithEvents TextBoxPeakPressureAngle As TextBox
+    Friend WithEvents TextBoxPeakPressure As TextBox
+    Friend WithEvents LabelAnalyzedDataControl As Label
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As TableLayoutPanel
+    Friend WithEvents LabelCyclesInAveragedData As Label
+    Friend WithEvents LabelNumberOfCycle As Label
+    Friend WithEvents TextBoxCyclesInAveragedData As TextBox
+    Friend WithEvents LabelStartCycle As Label
+    Friend WithEvents ButtonRefreshGraph As Button
+    Friend WithEvents TextBoxCyclesExcludedFromAveragedData As TextBox
+    Friend WithEvents CBAvg As CheckBox
+    Friend WithEvents LabelTotalCycles As Label
+    Friend WithEvents LabelExcludedCycles As Label
+    Friend WithEvents TBTotCyc As TextBox
+    Friend WithEvents TBNumCyc As TextBox
+    Friend WithEvents TrackStart As TrackBar
+    Friend WithEvents TBStartCyc As TextBox
+    Friend WithEvents LabelGraphControl As Label
+    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
+    Friend WithEvents LabelDataCaptureControl As Label
+    Friend WithEvents ButtonConfiguration As Button
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+End Class

@@ -1,0 +1,105 @@
+Public Class GraphView
+   Enum ColumnHeader
+      Name
+      View
+      Unit
+      Scale
+      Filter
+      Axis
+      Formula
+   End Enum
+
+   Public Event ViewHasChanged()
+   Public Event FilterValueChanged(row As Integer, column As Integer)
+   Public GraphCount As List(Of String) 'Text names of the displayed graphs
+
+   Private Const AxisPrimary As Integer = 1
+   Private Const AxisSecondary As Integer = 2
+
+   Private Sub DefaultGraphPropertise()
+      'Name, view, unit, scale, filter, axis, formula, color, line
+      AddGraph("Pressure 1", "bar", 1.0, 0.0, AxisPrimary, 5, 1, 1)
+      AddGraph("Pressure 2", "bar", 1.0, 0.0, AxisPrimary, 6, 1, 1)
+      AddGraph("Pressure 3", "bar", 1.0, 0.0, AxisPrimary, 7, 1, 1)
+      AddGraph("Pressure Rise 1", "bar", 1.0, 0.0, AxisSecondary, 10, 1, 1)
+      AddGraph("Volume", "m3", 1.0, 0.0, AxisSecondary, 9, 1, 1)
+      AddGraph("Compression Pressure", "bar", 1.0, 0.0, AxisPrimary, 11, 1, 1)
+      AddGraph("Combustion Temperature", "Kelvin", 1.0, 0.0, AxisSecondary, 12, 1, 1)
+      AddGraph("Rate of Pressure Rise 1", "bar/deg", 1.0, 0.0, AxisPrimary, 13, 1, 1)
+      AddGraph("Burn Fraction, Xb", "%", 1.0, 0.9, AxisSecondary, 14, 1, 1)
+      AddGraph("Heat Release Rate", "kJ/deg", 1.0, 0.0, AxisSecondary, 15, 1, 1)
+   End Sub
+
+   Private Sub AddGraph(_Name As String, _Unit As String, _Scale As Double, _filter As Double, _Axis As Integer, _Formula As Integer, _Colour As Integer, _Line As Integer)
+      ' Values must follow ColumnHeader order; False fills the View check box.
+      Dim Parameter() As String = {_Name, False, _Unit, _Scale, _filter, _Axis, _Formula}
+      GridView.Rows.Add(Parameter)
+   End Sub
+
+   Private Sub DefaultHeader()
+      ' The enum has seven names; six text columns are created here and the check box column
+      ' inserted at index 1 makes seven, so column indexes match ColumnHeader order.
+      GridView.ColumnCount = [Enum].GetNames(GetType(ColumnHeader)).Length - 1
+      Dim ColumnView As New DataGridViewCheckBoxColumn()
+      GridView.Columns.Insert(1, ColumnView)
+      GridView.Columns(0).Width = 200
+      GridView.Columns(1).Width = 50
+      ' Width zero keeps the Formula number out of sight while it stays in the row.
+      GridView.Columns(6).Width = 0
+      For index As Integer = 0 To GridView.ColumnCount - 1
+         GridView.Columns(index).Name = [Enum].GetName(GetType(ColumnHeader), index)
+      Next
+   End Sub
+
+   Public Sub PopulateList()
+      ' Rows need the columns, so the header is rebuilt before the graphs are added.
+      GridView.Columns.Clear()
+      DefaultHeader()
+      DefaultGraphPropertise()
+   End Sub
+
+   Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
+      ' Pressing Enter triggers OK without leaving the box, so the typed index is stored here
+      ' first.
+      TextBoxPolyIndex_Leave(TextBoxPolyIndex, e)
+      RaiseEvent ViewHasChanged()
+      Me.Hide()
+   End Sub
+
+   Private Sub TextBoxClear(sender As TextBox, e As EventArgs) Handles TextBoxPolyIndex.GotFocus, TextBoxIntakeTemp.GotFocus
+      sender.Text = ""
+   End Sub
+
+   Private Sub TextBoxPolyIndex_Leave(sender As TextBox, e As EventArgs) Handles TextBoxPolyIndex.Leave
+      ' An empty box or a lone "." keeps the previous value, which is then shown again.
+      If sender.Text <> "" And sender.Text <> "." Then CombustionData.Np = CDbl(sender.Text)
+      sender.Text = CombustionData.Np
+   End Sub
+
+   Private Sub TextBoxIntakeTemp_Leave(sender As Object, e As EventArgs) Handles TextBoxInjectAngle.Leave, TextBoxIntakeTemp.Leave
+      If sender.Text <> "" And sender.Text <> "." Then CombustionData.IntakeTemperature = sender.Text
+      sender.Text = CombustionData.IntakeTemperature
+   End Sub
+
+   Private Sub TextBoxNumeric_KeyPress(sender As TextBox, e As KeyPressEventArgs) Handles TextBoxPolyIndex.KeyPress, TextBoxIntakeTemp.KeyPress
+      If Asc(e.KeyChar) <> 8 Then
+         ' Only backspace, digits and "." pass, so no minus sign can be typed.
+         If Asc(e.KeyChar) < 46 Or Asc(e.KeyChar) > 57 Or Asc(e.KeyChar) = 47 Then e.Handled = True
+         If sender.Text.Contains(".") And Asc(e.KeyChar) = 46 Then e.Handled = True
+      End If
+   End Sub
+
+   Private Sub GridView_CellUpdate(sender As Object, e As DataGridViewCellEventArgs) Handles GridView.CellLeave, GridView.CellEnter, GridView.CellValueChanged
+      Const ColumnAxis = 5
+      Const ColumnFilter = 4
+      If e.ColumnIndex = ColumnFilter Then
+         RaiseEvent FilterValueChanged(e.RowIndex, e.ColumnIndex)
+      ElseIf e.ColumnIndex = ColumnAxis Then
+         ' Any axis other than 1 or 2 falls back to the primary axis.
+         If GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisSecondary Then
+            GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value = AxisPrimary
+         End If
+      End If
+   End Sub
+
+End Class
