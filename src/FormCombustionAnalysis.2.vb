@@ -10,16 +10,13 @@ Partial Public Class FormCombustionAnalysis
 
 #Region "form object"
     Private WithEvents TimerCombustionAnalogInputRefresh As Timer = New Timer()
-    Private FormConfigurations As Configurations = New Configurations()
-    Private FormView As GraphView = New GraphView()
 
 #End Region
 
 
 #Region "DAQ object"
-    Private AnalogInputControl As BufferedAiCtrl = New BufferedAiCtrl()
     Private MonitorInterval As Integer = 1000
-    Private Filter As CombustionData.DataRow = New CombustionData.DataRow()
+    Public Filter As CombustionData.DataRow = New CombustionData.DataRow()
 #End Region
 
 #Region "instantiate new graph form"
@@ -57,8 +54,6 @@ Partial Public Class FormCombustionAnalysis
 
 #Region "data analyzes variable"
     Private Pthres As Integer = 25
-    Private NumberOfSampleCaptured = 0
-    Private offset = 0
 #End Region
 
 #Region "splitted raw data"

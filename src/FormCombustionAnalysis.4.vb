@@ -20,8 +20,6 @@ Partial Public Class FormCombustionAnalysis
     'Data Graph Variable
 
 
-    Private NumberOfSampleCaptured As Integer
-    Private offset As Integer
 
 
     'Data Refresh in Timer

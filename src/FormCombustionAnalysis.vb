@@ -14,15 +14,15 @@ Partial Public Class FormCombustionAnalysis
     ''' Handles clauses bind to a WithEvents field. If a new instance is assigned, handlers move
     ''' off the old object and onto the new one. Setting the field to Nothing stops them.
     ''' </summary>
-    Private WithEvents FormConfigurations As Configurations
+    Private WithEvents FormConfigurations As Configurations = New Configurations()
 
-    Private WithEvents FormView As GraphView
+    Private WithEvents FormView As GraphView = New GraphView()
     ''' <summary>
     ''' Assigning a new acquisition control to this field moves its Handles bindings to the new
     ''' control. The old control stops raising into this form, and this field does not dispose
     ''' it.
     ''' </summary>
-    Public WithEvents AnalogInputControl As BufferedAiCtrl
+    Public WithEvents AnalogInputControl As BufferedAiCtrl = New BufferedAiCtrl()
 
     Public TimeSampleRate As Integer 'Sample rate in time based sampling
     Private TimeSampleSize As Integer 'Sample size in time based sampling
@@ -45,8 +45,8 @@ Partial Public Class FormCombustionAnalysis
     Private TargetedNumberOfSample As Integer
     Private DeviceNumber As Integer
     Private StartChannel As Integer
-    Private NumberOfSampleCaptured As Integer
-    Private offset As Integer
+    Private NumberOfSampleCaptured As Integer = 0
+    Private offset As Integer = 0
     ''' <summary>
     ''' This array has no size, so it is Nothing until it is assigned. Because it is Public,
     ''' readers outside this form must check it before they index it.

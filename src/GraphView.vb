@@ -44,8 +44,10 @@ Public Class GraphView
       GridView.Columns.Insert(1, ColumnView)
       GridView.Columns(0).Width = 200
       GridView.Columns(1).Width = 50
-      ' Width zero keeps the Formula number out of sight while it stays in the row.
-      GridView.Columns(6).Width = 0
+      ' The narrowest width keeps the Formula number out of sight while it stays in the row. The
+      ' framework takes a width below MinimumWidth as MinimumWidth; Mono throws, so it is asked
+      ' for directly.
+      GridView.Columns(6).Width = GridView.Columns(6).MinimumWidth
       For index As Integer = 0 To GridView.ColumnCount - 1
          GridView.Columns(index).Name = [Enum].GetName(GetType(ColumnHeader), index)
       Next
@@ -89,11 +91,20 @@ Public Class GraphView
       End If
    End Sub
 
+   ''' <summary>
+   ''' Mono raises CellValueChanged even when a value is set to what the cell holds, so a handler
+   ''' that resets the filter cell would call itself without end; the flag stops that.
+   ''' </summary>
+   Private IsRaisingFilterValueChanged As Boolean
+
    Private Sub GridView_CellUpdate(sender As Object, e As DataGridViewCellEventArgs) Handles GridView.CellLeave, GridView.CellEnter, GridView.CellValueChanged
       Const ColumnAxis = 5
       Const ColumnFilter = 4
       If e.ColumnIndex = ColumnFilter Then
+         If IsRaisingFilterValueChanged Then Return
+         IsRaisingFilterValueChanged = True
          RaiseEvent FilterValueChanged(e.RowIndex, e.ColumnIndex)
+         IsRaisingFilterValueChanged = False
       ElseIf e.ColumnIndex = ColumnAxis Then
          ' Any axis other than 1 or 2 falls back to the primary axis.
          If GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisSecondary Then
