@@ -1368,7 +1368,7 @@ Public Structure CombustionData
                                               FormCombustionAnalysis.TimeSampleRate,
                                               System.Environment.NewLine)
                 allCyclesContent.AppendLine("")
-                allCyclesContent.AppendFormat("Pressure Voltage1 (V),Pressure Voltage1 (V),Clock (PT),Index Voltage (V),Index (Boolean),Crank Angle (Deg),")
+                allCyclesContent.AppendFormat("Pressure Voltage1 (V),Pressure Voltage2 (V),Clock (PT),Index Voltage (V),Index (Boolean),Crank Angle (Deg),")
                 allCyclesContent.AppendFormat("Pressure1 ({0}),Pressure2 ({1}),Pressure3 ({2}),",
                                               Right(System.Enum.GetName(GetType(AnalogSensor.PressureUnit), Me.PressureSensor1.UnitOfSensitivity), 3),
                                               Right(System.Enum.GetName(GetType(AnalogSensor.PressureUnit), Me.PressureSensor2.Value.UnitOfSensitivity), 3),

@@ -127,8 +127,7 @@ Partial Public Class FormCombustionAnalysis
 
         AddHandler AnalogInputControl.Device.Reconnected, New EventHandler(Of DeviceEventArgs)(AddressOf AnalogInputControl_Reconnected)
         AddHandler AnalogInputControl.Device.Removed, New EventHandler(Of DeviceEventArgs)(AddressOf AnalogInputControl_Removed)
-
-        Me.TimerCombustionAnalogInputRefresh.Interval = Me.MonitorInterval
+        AddHandler AnalogInputControl.Device.PropertyChanged, New EventHandler(Of DeviceEventArgs)(AddressOf CombustionAnalogInput_PropertyChanged)
 
         Debug.WriteLine("form loaded")
 
@@ -147,6 +146,7 @@ Partial Public Class FormCombustionAnalysis
 
         Debug.WriteLine("applicatoinSettingsFilePath: {0}", ApplicationSettingsFilePath)
         LoadSavedConfiguration(ApplicationSettingsFilePath)
+        Me.TimerCombustionAnalogInputRefresh.Interval = Me.MonitorInterval
 
         ' The version label is only filled when running as a ClickOnce network deployment.
         ' Otherwise it keeps its designer text.
@@ -207,7 +207,7 @@ Partial Public Class FormCombustionAnalysis
             Filter.Pressure3 = CDbl(ConfigurationManager.AppSettings.Get("FilterPressure3"))
             FormView.GridView.Rows(2).Cells(4).Value = Filter.Pressure3
         End If
-        If (Not ConfigurationManager.AppSettings.Get("FilterPressureRate") = 0) Then
+        If (Not ConfigurationManager.AppSettings.Get("FilterPressureRise") = 0) Then
             Filter.PressureRise = CDbl(ConfigurationManager.AppSettings.Get("FilterPressureRise"))
             FormView.GridView.Rows(3).Cells(4).Value = Filter.PressureRise
         End If

@@ -89,12 +89,13 @@ Partial Public Class FormCombustionAnalysis
     Public AutoIndexAngle As CheckState
     Public AutoPPRDetect As CheckState
 
-    'Application Settings
+    'Application Settings: a folder under the user's application-data folder holds the settings
+    ' file and, beside it, the pointer file that names the settings file to load.
     Private ApplicationSettings As Settings
-    Private ApplicationSettingsFolder As String
-    Private ApplicationSettingsFilePath As String
+    Private ApplicationSettingsFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "ApplicationCombustionAnalysis")
+    Private ApplicationSettingsFilePath As String = IO.Path.Combine(ApplicationSettingsFolder, "Config.bin")
 
-    Private CurrentConfigurationFilePath As String
+    Private CurrentConfigurationFilePath As String = IO.Path.Combine(ApplicationSettingsFolder, "CurrentConfiguration.txt")
     Private SaveDataFilePath As String
     Private TestDescription As String
     Private ChartDidPainted As Boolean

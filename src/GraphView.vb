@@ -78,7 +78,7 @@ Public Class GraphView
       sender.Text = CombustionData.Np
    End Sub
 
-   Private Sub TextBoxIntakeTemp_Leave(sender As Object, e As EventArgs) Handles TextBoxInjectAngle.Leave, TextBoxIntakeTemp.Leave
+   Private Sub TextBoxIntakeTemp_Leave(sender As Object, e As EventArgs) Handles TextBoxIntakeTemp.Leave
       If sender.Text <> "" And sender.Text <> "." Then CombustionData.IntakeTemperature = sender.Text
       sender.Text = CombustionData.IntakeTemperature
    End Sub
