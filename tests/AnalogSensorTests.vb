@@ -12,3 +12,16 @@ Public Class AnalogSensorTests
         Assert.Equal(0.00144 * 14.503773773, perPsi.SensitivityConversion(), 9)
     End Sub
 End Class
+
+Public Class FilePathTests
+    <Fact>
+    Public Sub OnlyAbsoluteDrivePathsAreValid()
+        Ui.Run(Sub()
+                   Dim form = Ui.StartMainForm(Nothing)
+                   Assert.True(form.IsValidFileNameOrPath("C:\data.csv"))
+                   For Each name As String In {Nothing, "", "data.csv", "\\server\share\data.csv", "1:\data.csv", "C:\da?ta.csv", "C:data.csv"}
+                       Assert.False(form.IsValidFileNameOrPath(name), name)
+                   Next
+               End Sub)
+    End Sub
+End Class

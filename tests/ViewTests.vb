@@ -1,0 +1,52 @@
+Imports ApplicationCombustionAnalysis
+
+''' <summary>
+''' The rules of the View dialog's entries.
+''' </summary>
+Public Class ViewTests
+
+    <Fact>
+    Public Sub FilterValuesOutsideZeroToOneResetToZero()
+        Ui.Run(Sub()
+                   Dim form = Ui.StartMainForm(Nothing)
+                   Dim view = CType(Ui.Member(form, "FormView"), GraphView)
+                   Dim burnFraction = view.GridView.Rows(8).Cells(4)
+
+                   burnFraction.Value = "0.5"
+                   Assert.Equal(0.5, form.Filter.BurnFraction)
+                   For Each entry As String In {"1.5", "0", "-0.2", "abc"}
+                       burnFraction.Value = entry
+                       Assert.Equal(0, CDbl(burnFraction.Value))
+                       Assert.Equal(0.5, form.Filter.BurnFraction)
+                   Next
+                   ' The volume row has no filter.
+                   view.GridView.Rows(4).Cells(4).Value = "0.5"
+                   Assert.Equal(0, CDbl(view.GridView.Rows(4).Cells(4).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub IntakeTemperatureBoxSetsItAndTheInjectionAngleBoxDoesNot()
+        Ui.Run(Sub()
+                   Dim form = Ui.StartMainForm(Nothing)
+                   Dim view = CType(Ui.Member(form, "FormView"), GraphView)
+                   Try
+                       view.TextBoxIntakeTemp.Text = "320"
+                       Ui.Raise(view.TextBoxIntakeTemp, "OnLeave", EventArgs.Empty)
+                       Assert.Equal(320, CombustionData.IntakeTemperature)
+                       ' An empty box keeps the value and shows it again.
+                       view.TextBoxIntakeTemp.Text = ""
+                       Ui.Raise(view.TextBoxIntakeTemp, "OnLeave", EventArgs.Empty)
+                       Assert.Equal("320", view.TextBoxIntakeTemp.Text)
+
+                       view.TextBoxInjectAngle.Text = "15"
+                       Ui.Raise(view.TextBoxInjectAngle, "OnLeave", EventArgs.Empty)
+                       Assert.Equal(320, CombustionData.IntakeTemperature)
+                       Assert.Equal("15", view.TextBoxInjectAngle.Text)
+                   Finally
+                       CombustionData.IntakeTemperature = 300
+                   End Try
+               End Sub)
+    End Sub
+
+End Class
