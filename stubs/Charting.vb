@@ -83,9 +83,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 Return found
             End Get
         End Property
-
-        Public Sub Invalidate()
-        End Sub
     End Class
 
     Public Class ChartAreaCollection
@@ -104,6 +101,12 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Class SeriesCollection
         Inherits ChartNamedElementCollection(Of Series)
+
+        ''' <summary>
+        ''' The chart repaints its series itself when it is invalidated.
+        ''' </summary>
+        Public Sub Invalidate()
+        End Sub
 
         Public Overloads Function Add(name As String) As Series
             Dim series As New Series(name)
