@@ -160,7 +160,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub ConfigurationSaveAndOpenOtherSettingsFiles()
+    Public Sub ConfigurationSaveAndOpenOtherSettingsFilesAndCancel()
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm(SignalFile())
                    Dim other As String = Path.Combine(Ui.NewFolder(), "engine2.bin")
@@ -168,14 +168,22 @@ Public Class JobTests
                                        dialog.TextBoxStroke.Text = "90"
                                        AnswerFileDialog(other)
                                        dialog.ButtonSave.PerformClick()
+                                       dialog.TextBoxBore.Text = "99"
                                    End Sub, ok:=False)
                    Assert.True(File.Exists(other))
 
+                   ' Cancel drops the edits, and what Open loaded.
+                   Configure(form, Sub(dialog)
+                                       Assert.Equal("48", dialog.TextBoxStroke.Text)
+                                       Assert.Equal("60", dialog.TextBoxBore.Text)
+                                       AnswerFileDialog(other)
+                                       dialog.ButtonOpen.PerformClick()
+                                       Assert.Equal("90", dialog.TextBoxStroke.Text)
+                                   End Sub, ok:=False)
                    Configure(form, Sub(dialog)
                                        Assert.Equal("48", dialog.TextBoxStroke.Text)
                                        AnswerFileDialog(other)
                                        dialog.ButtonOpen.PerformClick()
-                                       Assert.Equal("90", dialog.TextBoxStroke.Text)
                                        Assert.Equal("Configurations - engine2", dialog.Text)
                                    End Sub)
                    Configure(form, Sub(dialog) Assert.Equal("90", dialog.TextBoxStroke.Text), ok:=False)

@@ -61,28 +61,4 @@ Public Class SettingsTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub CancelDropsTheEdits()
-        Ui.Run(Sub()
-                   Dim form = Ui.StartMainForm(Nothing)
-                   Configure(form, Sub(dialog) dialog.TextBoxPulsePerRevolution.Text = "720")
-                   Dim other As String = Path.Combine(Ui.NewFolder(), "other.bin")
-                   Configure(form, Sub(dialog)
-                                       dialog.TextBoxPulsePerRevolution.Text = "360"
-                                       AnswerFileDialog(other)
-                                       dialog.ButtonSave.PerformClick()
-                                       dialog.TextBoxBore.Text = "99"
-                                   End Sub, ok:=False)
-                   Configure(form, Sub(dialog)
-                                       Assert.Equal("720", dialog.TextBoxPulsePerRevolution.Text)
-                                       Assert.Equal("60", dialog.TextBoxBore.Text)
-                                       ' What Open loads is dropped by Cancel too.
-                                       AnswerFileDialog(other)
-                                       dialog.ButtonOpen.PerformClick()
-                                       Assert.Equal("360", dialog.TextBoxPulsePerRevolution.Text)
-                                   End Sub, ok:=False)
-                   Configure(form, Sub(dialog) Assert.Equal("720", dialog.TextBoxPulsePerRevolution.Text), ok:=False)
-               End Sub)
-    End Sub
-
 End Class
