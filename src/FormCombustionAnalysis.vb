@@ -100,7 +100,7 @@ Partial Public Class FormCombustionAnalysis
     Private TestDescription As String
     Private ChartDidPainted As Boolean
 
-    Private IsRawVsTimeChartVisible As Boolean
+    Private IsRawVsTimeChartVisible As Boolean = True
     Private IsAverageSelected As Boolean
     Private IsShowPressureRiseSelected As Boolean
     Private IsAutoSave As Boolean

@@ -46,6 +46,8 @@ Public Class JobTests
                    Assert.Equal("Ready", form.ToolStripStatusLabelStatus.Text)
                    Assert.True(form.ChartPressureVsCrankAngle.Series(0).Points.Count > 700)
                    Assert.True(form.ChartPressureVsVolume.Series(0).Points.Count > 700)
+                   ' The raw-signal panel is open from the start, and fills without a double-click.
+                   Assert.Equal({"Pressure1", "Index"}, form.ChartRawVsTime.Series.Select(Function(s) s.Name))
                End Sub)
     End Sub
 
@@ -244,7 +246,7 @@ Public Class JobTests
                    form.TBPin.Text = "2"
                    Assert.Equal(2.0, form.Pin)
 
-                   ' The raw signals show once the splitter is double-clicked; the wheel pans them.
+                   ' A double-click on the splitter closes the raw signals' panel, another opens it; the wheel pans them.
                    Ui.Raise(form.SplitContainerUpDown, "OnDoubleClick", EventArgs.Empty)
                    Ui.Raise(form.SplitContainerUpDown, "OnDoubleClick", EventArgs.Empty)
                    Assert.Equal({"Pressure1", "Index"}, form.ChartRawVsTime.Series.Select(Function(s) s.Name))
