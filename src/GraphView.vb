@@ -65,7 +65,7 @@ Public Class GraphView
       ' first.
       TextBoxPolyIndex_Leave(TextBoxPolyIndex, e)
       RaiseEvent ViewHasChanged()
-      Me.Hide()
+      Me.DialogResult = DialogResult.OK
    End Sub
 
    Private Sub TextBoxClear(sender As TextBox, e As EventArgs) Handles TextBoxPolyIndex.GotFocus, TextBoxIntakeTemp.GotFocus

@@ -207,6 +207,8 @@ Public Class JobTests
                                                   End Sub)
                        form.ButtonView.PerformClick()
 
+                       ' The modal dialog's end gives the main window back its input.
+                       Assert.True(form.Enabled, "the main window stays disabled after OK")
                        Assert.Equal(1.3, CombustionData.Np)
                        Dim names = MainChartSeries(form)
                        Assert.Equal({"Pressure 1 ← (bar)", "Burn Fraction, Xb → (%)"}, names)
