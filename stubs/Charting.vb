@@ -263,18 +263,71 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     ''' <summary>
-    ''' Minimum, Maximum and Interval keep what is set; NaN means automatic.
+    ''' Minimum, Maximum and Interval keep what is set; NaN means automatic. A change of the range
+    ''' or the scale repaints the chart that shows the axis.
     ''' </summary>
     Public Class Axis
         Inherits ChartNamedElement
-        Public Property Minimum As Double = Double.NaN
-        Public Property Maximum As Double = Double.NaN
-        Public Property Interval As Double = Double.NaN
+        Private ReadOnly area As ChartArea
+        Private minimumValue As Double = Double.NaN
+        Private maximumValue As Double = Double.NaN
+        Private intervalValue As Double = Double.NaN
+        Private isLogarithmicValue As Boolean
+        Private logarithmBaseValue As Double = 10
+
+        Public Property Minimum As Double
+            Get
+                Return minimumValue
+            End Get
+            Set(value As Double)
+                minimumValue = value
+                area.RecalculateAxesScale()
+            End Set
+        End Property
+
+        Public Property Maximum As Double
+            Get
+                Return maximumValue
+            End Get
+            Set(value As Double)
+                maximumValue = value
+                area.RecalculateAxesScale()
+            End Set
+        End Property
+
+        Public Property Interval As Double
+            Get
+                Return intervalValue
+            End Get
+            Set(value As Double)
+                intervalValue = value
+                area.RecalculateAxesScale()
+            End Set
+        End Property
+
+        Public Property IsLogarithmic As Boolean
+            Get
+                Return isLogarithmicValue
+            End Get
+            Set(value As Boolean)
+                isLogarithmicValue = value
+                area.RecalculateAxesScale()
+            End Set
+        End Property
+
+        Public Property LogarithmBase As Double
+            Get
+                Return logarithmBaseValue
+            End Get
+            Set(value As Double)
+                logarithmBaseValue = value
+                area.RecalculateAxesScale()
+            End Set
+        End Property
+
         Public Property IntervalAutoMode As IntervalAutoMode
         Public Property IsStartedFromZero As Boolean = True
         Public Property IsLabelAutoFit As Boolean = True
-        Public Property IsLogarithmic As Boolean
-        Public Property LogarithmBase As Double = 10
         Public Property LineColor As Color = Color.Black
         Public Property Title As String = ""
         Public Property TitleForeColor As Color
@@ -286,8 +339,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property ScrollBar As New AxisScrollBar()
         Public ReadOnly Property ScaleView As New AxisScaleView()
 
-        Public Sub New(name As String)
+        Public Sub New(name As String, area As ChartArea)
             Me.Name = name
+            Me.area = area
         End Sub
     End Class
 
@@ -302,9 +356,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property BackColor As Color
         Public Property BorderColor As Color
         Public Property ShadowColor As Color
-        Public ReadOnly Property AxisX As New Axis("X axis")
-        Public ReadOnly Property AxisY As New Axis("Y (Value) axis")
-        Public ReadOnly Property AxisY2 As New Axis("Secondary Y (Value) axis")
+        Public ReadOnly Property AxisX As New Axis("X axis", Me)
+        Public ReadOnly Property AxisY As New Axis("Y (Value) axis", Me)
+        Public ReadOnly Property AxisY2 As New Axis("Secondary Y (Value) axis", Me)
         Public ReadOnly Property CursorX As New Cursor()
         Public ReadOnly Property CursorY As New Cursor()
         Friend Owner As Chart

@@ -253,7 +253,10 @@ Public Class JobTests
                    Ui.Raise(form.SplitContainerUpDown, "OnDoubleClick", EventArgs.Empty)
                    Assert.Equal({"Pressure1", "Index"}, form.ChartRawVsTime.Series.Select(Function(s) s.Name))
                    Dim axis = form.ChartRawVsTime.ChartAreas(0).AxisX
+                   Dim repainted As Boolean = False
+                   AddHandler form.ChartRawVsTime.Invalidated, Sub() repainted = True
                    Ui.Raise(form.ChartRawVsTime, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+                   Assert.True(repainted, "the raw chart is not repainted with its new range")
                    Assert.Equal(1000, axis.Minimum)
                    Assert.Equal(6000, axis.Maximum)
                End Sub)
@@ -266,10 +269,15 @@ Public Class JobTests
                    ConfigureForSignal(form)
                    RunOnce(form)
                    Dim chart = form.ChartPressureVsCrankAngle
+                   Dim repainted As Boolean = False
+                   AddHandler chart.Invalidated, Sub() repainted = True
                    Ui.WhenShown(Of FormFormatAxis)(Sub(dialog)
+                                                       repainted = False
                                                        dialog.TextBoxMaximum.Text = "50"
                                                        dialog.TextBoxMaximum.Modified = True
                                                        Ui.Raise(dialog.TextBoxMaximum, "OnValidated", EventArgs.Empty)
+                                                       ' The chart shows the new maximum while the dialog is open.
+                                                       Assert.True(repainted, "the chart is not repainted with its new maximum")
                                                        Ui.Click(dialog.CheckBoxShowGridLine)
                                                        dialog.ButtonClose.PerformClick()
                                                    End Sub)
