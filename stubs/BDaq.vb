@@ -2,7 +2,7 @@
 ' machine does not have. The samples come from the text file named by the environment variable
 ' BDAQ_SIGNAL_FILE, one line per scan with comma-separated voltages, column k being channel k.
 ' While that file exists, device number 0 is present; any other number, or no file, is a card
-' that is not plugged in. The stand-in never unplugs itself.
+' that is not plugged in. Deleting the file unplugs the selected card, putting it back plugs it in.
 Imports System.Globalization
 Imports System.IO
 Imports System.Threading
@@ -68,6 +68,14 @@ Namespace Global.Automation.BDaq
         Public Event PropertyChanged As EventHandler(Of DeviceEventArgs)
 
         Public Property Description As String = ""
+
+        Friend Sub RaisePlugged(present As Boolean)
+            If present Then
+                RaiseEvent Reconnected(Me, New DeviceEventArgs())
+            Else
+                RaiseEvent Removed(Me, New DeviceEventArgs())
+            End If
+        End Sub
     End Class
 
     Public Class ScanChannel
@@ -109,6 +117,8 @@ Namespace Global.Automation.BDaq
         Private captured As Double() = New Double() {}
         Private capturedCount As Integer
         Private stopRequested As Boolean
+        Private watcher As Thread
+        Private disposed As Boolean
 
         Private Shared Function SignalFile() As String
             Return Environment.GetEnvironmentVariable(SignalFileVariable)
@@ -133,8 +143,27 @@ Namespace Global.Automation.BDaq
                 End If
                 selectedDeviceValue = value
                 Device.Description = "Signal file card 4716,BID#" & value.DeviceNumber
+                If watcher Is Nothing Then
+                    watcher = New Thread(AddressOf WatchDevice) With {.IsBackground = True}
+                    watcher.Start()
+                End If
             End Set
         End Property
+
+        ''' <summary>
+        ''' About once a second, while a device is selected: Removed when its signal file has gone
+        ''' away, Reconnected when the file is back.
+        ''' </summary>
+        Private Sub WatchDevice()
+            Dim present As Boolean = True
+            While Not disposed
+                Thread.Sleep(1000)
+                Dim selected As DeviceInformation = selectedDeviceValue
+                If disposed OrElse selected Is Nothing OrElse IsPresent(selected.DeviceNumber) = present Then Continue While
+                present = Not present
+                Device.RaisePlugged(present)
+            End While
+        End Sub
 
         Public ReadOnly Property Initialized As Boolean
             Get
@@ -232,6 +261,7 @@ Namespace Global.Automation.BDaq
 
         Public Sub Dispose() Implements IDisposable.Dispose
             [Stop]()
+            disposed = True
         End Sub
 
     End Class

@@ -31,6 +31,19 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub RemovedAndReconnectedCardShowsInTheStatus()
+        Ui.Run(Sub()
+                   Dim file As String = SignalFile()
+                   Dim form = Ui.StartMainForm(file)
+                   Assert.Equal("Ready", form.ToolStripStatusLabelStatus.Text)
+                   IO.File.Move(file, file & ".away")
+                   Assert.True(Ui.WaitFor(Function() form.ToolStripStatusLabelStatus.Text = "DAQ error", 5), "the removed card is not shown")
+                   IO.File.Move(file & ".away", file)
+                   Assert.True(Ui.WaitFor(Function() form.ToolStripStatusLabelStatus.Text = "Ready", 5), "the reconnected card is not shown")
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RunOnceCapturesAndShowsTheResults()
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm(SignalFile())

@@ -72,9 +72,11 @@ Public NotInheritable Class Ui
 
     ''' <summary>
     ''' A new default instance of the main window, loaded with its settings under a new folder,
-    ''' with the stand-in card reading signalFile (no card when Nothing).
+    ''' with the stand-in card reading signalFile (no card when Nothing). The windows before it are
+    ''' closed, which releases their cards.
     ''' </summary>
     Public Shared Function StartMainForm(signalFile As String, Optional configFolder As String = Nothing) As FormCombustionAnalysis
+        Application.OpenForms.OfType(Of FormCombustionAnalysis)().ToList().ForEach(Sub(f) f.Close())
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", If(configFolder, NewFolder()))
         Environment.SetEnvironmentVariable("BDAQ_SIGNAL_FILE", signalFile)
         Global.ApplicationCombustionAnalysis.My.MyProject.Forms.FormCombustionAnalysis = Nothing
