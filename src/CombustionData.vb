@@ -175,8 +175,8 @@ Public Structure CombustionData
         ' One index column plus one per pressure sensor. This is the stride of the interlaced
         ' array, so it must be set before splitting.
         Me.numberOfColumn = Me.NumberOfPressureSensor + 1
-        If Me.numberOfColumn - 1 > 2 Then isPressureSensor2Enabled = True
-        If Me.numberOfColumn - 1 > 3 Then isPressureSensor3Enabled = True
+        If Me.numberOfColumn - 1 > 1 Then Me.IsPressureSensor2Enabled = True
+        If Me.numberOfColumn - 1 > 2 Then Me.IsPressureSensor3Enabled = True
 
         IsScopeMode = False
 
@@ -213,7 +213,7 @@ Public Structure CombustionData
         Dim Pmax As Single
         Dim PminNow As Single
         Dim Pint As Single
-        Dim PnTix(3000) As Single
+        Dim PnTix(PressureVoltage1.Count) As Single
         Dim Nexc As Integer
         Dim t1 As Integer
         Dim t2 As Integer
@@ -259,7 +259,7 @@ Public Structure CombustionData
                 End If
             End If
 
-            ' PnTix has 3001 slots, so a window longer than 3000 samples throws here.
+            ' PnTix has a slot for every sample, so a window of any length fits.
             If Nexc >= 1 And Whole = False Then PnTix(tt2 - tt1) += PressureVoltage1(tt2)
 
         Next tt2

@@ -105,6 +105,8 @@ Public Class Configurations
     End Sub
 
     Private Sub TextBoxNumberOfCycle_Leave(sender As Object, e As EventArgs) Handles TextBoxNumberOfCycle.Leave
+        ' A cycle count that is not a number becomes 1 before the sample count is recomputed from it.
+        If Not IsNumeric(TextBoxNumberOfCycle.Text) Then TextBoxNumberOfCycle.Text = "1"
         updateNumberOfSample()
     End Sub
 
@@ -177,8 +179,9 @@ Public Class Configurations
     End Sub
 
     Private Sub updateDisplacementCR()
-        ' If any of the three fields is not numeric, the tooltips keep their previous text.
-        If IsNumeric(TextBoxBore.Text) And IsNumeric(TextBoxStroke.Text) And IsNumeric(TBCV.Text) Then
+        ' If any of the three fields is not numeric, or the chamber volume is zero, the tooltips keep
+        ' their previous text.
+        If IsNumeric(TextBoxBore.Text) And IsNumeric(TextBoxStroke.Text) And IsNumeric(TBCV.Text) AndAlso CDbl(TBCV.Text) <> 0 Then
             'assume bore/stroke in mm, compression chamber in cc
             Dim displacementVolume As Integer = CInt(3.1415927 * (CDbl(TextBoxBore.Text) ^ 2) * CDbl(TextBoxStroke.Text) / 4000)
             ' The ratio is held ×10 as an Integer so that dividing by 10 later keeps one decimal.

@@ -22,7 +22,8 @@ Public Structure Engine
   Property NumberOfStroke As StrokeNumber
 
   ''' <summary>
-  ''' Sizes come in mm and mm³, so 86 mm becomes 0.086 m and 50000 mm³ becomes 0.00005 m³.
+  ''' Sizes come in mm and the clearance volume in cc, so 86 mm becomes 0.086 m and 50 cc becomes
+  ''' 0.00005 m³.
   ''' </summary>
   Sub New(bore As Double, stroke As Double, connectingRod As Double, clearanceVolume As Double, strokeNumber As StrokeNumber)
     With Me

@@ -41,8 +41,9 @@ Partial Public Class FormCombustionAnalysis
         End Get
         Set(value As Integer)
             ' Cycle numbers start at 1. The value is also pushed into TrackStart, which throws if
-            ' it is outside that track bar's Minimum and Maximum.
+            ' it is outside that track bar's Minimum and Maximum, so it is kept to the Maximum.
             If value < 1 Then value = 1
+            If value > TrackStart.Maximum Then value = TrackStart.Maximum
             chartStartCycleValue = value
             TrackStart.Value = value
             TBStartCyc.Text = value.ToString()

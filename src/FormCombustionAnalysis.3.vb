@@ -23,12 +23,12 @@ Partial Public Class FormCombustionAnalysis
         TBTotCyc.Text = String.Format("{0}", CombustionData.Count)
         TextBoxCyclesInAveragedData.Text = String.Format("{0}", CombustionData.AveragedCycle.SpecialInfo)
         TextBoxCyclesExcludedFromAveragedData.Text = String.Format("{0}", CombustionData.Count - CombustionData.AveragedCycle.SpecialInfo)
-        If (FormView.TextBoxInjectAngle.Text = 0) Then
+        If (Val(FormView.TextBoxInjectAngle.Text) = 0) Then
             LabelSOI.Text = "Start of Ignition"
             TextBoxStartOfIgnition.Text = String.Format("{0:f2}", CombustionData.AveragedCycle.StartOfIgnition)
         Else
             LabelSOI.Text = "Ignition Delay (degree)"
-            TextBoxStartOfIgnition.Text = String.Format("{0:f2}", CombustionData.AveragedCycle.StartOfIgnition - FormView.TextBoxInjectAngle.Text)
+            TextBoxStartOfIgnition.Text = String.Format("{0:f2}", CombustionData.AveragedCycle.StartOfIgnition - Val(FormView.TextBoxInjectAngle.Text))
             Debug.WriteLine("*** SOI calc:" + Str(CombustionData.AveragedCycle.StartOfIgnition) + " - " + FormView.TextBoxInjectAngle.Text)
         End If
 

@@ -275,7 +275,8 @@ Partial Public Class FormCombustionAnalysis
 #Region "Data Acquision"
     ''' <summary>
     ''' Runs on the driver's thread. GetData copies e.Count values, so AnalogInputRawData must hold
-    ''' at least that many. Any exception here is swallowed.
+    ''' at least that many. Any exception here is swallowed. The status label is set on the UI
+    ''' thread.
     ''' </summary>
     Private Sub CombustionAnalogInput_Stopped(ByVal sender As Object, ByVal e As BfdAiEventArgs)
         Try
@@ -304,7 +305,7 @@ Partial Public Class FormCombustionAnalysis
 
         End Try
 
-        UpdateToolStripStatusLabel(Status.Ready)
+        BeginInvoke(Sub() UpdateToolStripStatusLabel(Status.Ready))
 
     End Sub
 
@@ -661,7 +662,7 @@ Partial Public Class FormCombustionAnalysis
     End Sub
 
     Private Sub ButtonPV_Click(sender As System.Object, e As System.EventArgs) Handles ButtonPV.Click
-        pressureVsVolumeGraphForm.updateGraph(CombustionData.DataColumnInRange(CombustionData.DataColumn.BurnFraction, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}), CombustionData.DataColumnInRange(CombustionData.DataColumn.CrankAngle, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}))
+        pressureVsVolumeGraphForm.updateGraph(CombustionData.DataColumnInRange(CombustionData.DataColumn.Pressure1, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}), CombustionData.DataColumnInRange(CombustionData.DataColumn.Volume, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}), "Volume, m3")
     End Sub
 
     Private Sub ButtonSelectOutputFile_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSelectFileAndSave.Click

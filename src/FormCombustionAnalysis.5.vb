@@ -140,8 +140,9 @@ Partial Public Class FormCombustionAnalysis
 
     End Sub
     Private Sub TextBoxNumberOfCycle_Validated(sender As Object, e As EventArgs) Handles TBNumCyc.Validated
-        ' CInt throws on text that is not numeric. Writing the value back shows the rounded whole
-        ' number.
+        ' Text that is not numeric is replaced by the current count. Writing the value back shows
+        ' the rounded whole number.
+        If Not IsNumeric(TBNumCyc.Text) Then TBNumCyc.Text = ChartNumberOfCycle.ToString
         ChartNumberOfCycle = CInt(TBNumCyc.Text)
         TBNumCyc.Text = ChartNumberOfCycle.ToString
         ' AllCycles is only read once data exists.
@@ -162,6 +163,8 @@ Partial Public Class FormCombustionAnalysis
     End Sub
 
     Private Sub TextBoxStartCycle_Validated(sender As Object, e As EventArgs) Handles TBStartCyc.Validated
+        ' Text that is not numeric is replaced by the current start cycle.
+        If Not IsNumeric(TBStartCyc.Text) Then TBStartCyc.Text = ChartStartCycle.ToString
         ChartStartCycle = CInt(TBStartCyc.Text)
         If CombustionData.Count = 0 Then Exit Sub
         UpdateGraphData(FormCombustionAnalysis.Graphs.PressureVsCrankAngle)

@@ -1,5 +1,6 @@
 ''' <summary>
-''' A window with one curve against crank angle, styled as the main charts.
+''' A window with one curve against crank angle (or the X values the caller names), styled as the
+''' main charts.
 ''' </summary>
 Public Class FormGraph
 
@@ -9,10 +10,10 @@ Public Class FormGraph
     ''' Plots yValues against xValues, replacing the previous curve, and shows the window without
     ''' blocking the main one.
     ''' </summary>
-    Public Sub updateGraph(yValues As List(Of Double), xValues As List(Of Double))
+    Public Sub updateGraph(yValues As List(Of Double), xValues As List(Of Double), Optional xTitle As String = "Crank angle, deg")
         If graph Is Nothing Then
             graph = New darkChart(ChartGraph)
-            graph.axesTitles("Crank angle, deg", "")
+            graph.axesTitles(xTitle, "")
         End If
 
         ChartGraph.Series.Clear()

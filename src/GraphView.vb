@@ -106,8 +106,8 @@ Public Class GraphView
          RaiseEvent FilterValueChanged(e.RowIndex, e.ColumnIndex)
          IsRaisingFilterValueChanged = False
       ElseIf e.ColumnIndex = ColumnAxis Then
-         ' Any axis other than 1 or 2 falls back to the primary axis.
-         If GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisSecondary Then
+         ' Any axis other than 1 or 2, or text that is not a number, falls back to the primary axis.
+         If Not IsNumeric(GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value) OrElse (GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisSecondary) Then
             GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value = AxisPrimary
          End If
       End If

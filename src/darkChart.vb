@@ -354,9 +354,17 @@ Public Class darkChart
     End Sub
 
     Public Sub SeriesName(ByVal name As String, ByVal seriesIndex As Integer)
-        ' States and legend items are keyed by series name, so renaming a series here leaves later
-        ' legend clicks looking up the old name.
+        ' States and legend items are keyed by series name, so a series that has them takes them
+        ' along to its new name.
+        Dim oldName As String = chart.Series.Item(seriesIndex).Name
         chart.Series.Item(seriesIndex).Name = name
+        If oldName <> name AndAlso seriesStates.ContainsKey(oldName) Then
+            Dim state As seriesState = seriesStates(oldName)
+            seriesStates.Remove(oldName)
+            state.name = name
+            seriesStates.Add(name, state)
+            chart.Legends(customLegend).CustomItems(state.seriesIndexInCustomLegend).Name = name
+        End If
     End Sub
 
     Private Sub Chart_MouseDown(sender As Object, e As MouseEventArgs) Handles chart.MouseDown
@@ -604,7 +612,7 @@ Public Class darkChart
                 Using w As IO.StreamWriter = IO.File.CreateText(path)
                     w.Write("Crank Angle (deg) ,")
                     columnCounter = 0
-                    For Each s As System.Windows.Forms.DataVisualization.Charting.Series In FormCombustionAnalysis.ChartPressureVsCrankAngle.Series
+                    For Each s As System.Windows.Forms.DataVisualization.Charting.Series In chart.Series
                         ' Commas are trimmed from the ends of each name so a name cannot add a CSV
                         ' column; arrow characters at either end are dropped from the header too.
                         w.Write(s.Name.Trim(",", "←", "→") & ",")
@@ -619,16 +627,16 @@ Public Class darkChart
 
                     For Each row As DataRow In chartData.Rows
 
-                        ' Rows are counted from this chart's exported table, but values are read
-                        ' by point index from ChartPressureVsCrankAngle, so every series there
-                        ' needs at least as many points as that table has rows.
-                        sw.Write(FormCombustionAnalysis.ChartPressureVsCrankAngle.Series(0).Points(counter).XValue.ToString & ",") 'crank angle
+                        ' Rows are counted from the first series' exported table, and values are
+                        ' read by point index from this chart, so every series needs at least as
+                        ' many points as the first one.
+                        sw.Write(chart.Series(0).Points(counter).XValue.ToString & ",") 'crank angle
 
-                        sw.Write(FormCombustionAnalysis.ChartPressureVsCrankAngle.Series(0).Points(counter).YValues(0).ToString & ",") 'pressure
+                        sw.Write(chart.Series(0).Points(counter).YValues(0).ToString & ",") 'pressure
                         ' Series(0) already filled the first value column, so the loop starts at
                         ' 1. Each line ends with a trailing comma and a space.
                         For i = 1 To columnCounter - 1 'Write the rest of the data value
-                            sw.Write(FormCombustionAnalysis.ChartPressureVsCrankAngle.Series(i).Points(counter).YValues(0).ToString & ",")
+                            sw.Write(chart.Series(i).Points(counter).YValues(0).ToString & ",")
                         Next
                         counter = counter + 1
                         sw.WriteLine(" ")
@@ -646,8 +654,9 @@ Public Class darkChart
 
 #Region "Format Axis form"
     Private Function textBoxValue(ByRef textBox As TextBox) As Double
-        ' The text is converted to Double implicitly; text that is not a number throws
-        ' InvalidCastException.
+        ' Text that is not a number, such as an empty box, reads as NaN, which sets the axis to
+        ' automatic.
+        If Not IsNumeric(textBox.Text) Then Return Double.NaN
         Return textBox.Text
     End Function
 

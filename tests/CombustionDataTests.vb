@@ -43,6 +43,11 @@ Public Class CombustionDataTests
                    Dim timeBased = Analyse(rows, timeBased:=True, pulsesPerRevolution:=1000)
                    Assert.Equal(360, timeBased.DatasPerRevolution)
                    Assert.InRange(timeBased.AveragedPeakPressureAngle(), Signal.PeakAngle - 2, Signal.PeakAngle + 2)
+
+                   ' Five scans a degree: a two-revolution window of over 3000 scans.
+                   Dim fast = Analyse(rows.SelectMany(Function(row) Enumerable.Repeat(row, 5)).ToList(), timeBased:=True)
+                   Assert.True(fast.DatasPerRevolution > 1500)
+                   Assert.Equal(Signal.PeakPressure(), fast.AveragedPeakPressure(), 0.2)
                End Sub)
     End Sub
 
@@ -143,12 +148,17 @@ Public Class CombustionDataTests
     <Fact>
     Public Sub ExportThenImportGivesTheSameData()
         Ui.Run(Sub()
-                   MainForm()
+                   Dim form = MainForm()
                    RoundTrip(Analyse(Signal.Scans(5)), 2)
                    RoundTrip(Analyse(Signal.Scans(5, pressures:=3), stroke:=Engine.StrokeNumber.TwoStroke), 4)
                    ' A time-based file holds pressures 1 and 2 and the clock; pressure 1 is read from
                    ' its own column.
                    RoundTrip(Analyse(Signal.Scans(5), timeBased:=True), 2)
+                   ' A time-based capture of three channels holds pressure 2, whatever the settings say.
+                   form.TimeBasedNumberOfChannel = 3
+                   Dim rows = Signal.Scans(5, pressures:=2)
+                   RoundTrip(New CombustionData(Signal.Interlaced(rows), Signal.SyntheticEncoder, Signal.SyntheticEngine, Signal.SyntheticSensor, Signal.SyntheticSensor, Signal.SyntheticSensor,
+                                                False, False, True, rows.Count), 3)
                End Sub)
     End Sub
 

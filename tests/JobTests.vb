@@ -48,8 +48,12 @@ Public Class JobTests
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm(SignalFile())
                    ConfigureForSignal(form)
+                   Dim statusThreads As New List(Of Integer)
+                   AddHandler form.ToolStripStatusLabelStatus.TextChanged, Sub() statusThreads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
                    RunOnce(form)
 
+                   ' The card reports the end of the capture on its own thread; the status is set on the UI thread.
+                   Assert.All(statusThreads, Sub(id) Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, id))
                    Assert.InRange(CInt(form.TBTotCyc.Text), 10, 12)
                    Assert.Equal(form.TBTotCyc.Text, form.TextBoxCyclesInAveragedData.Text)
                    Assert.Equal(Signal.PeakPressure(), Number(form.TextBoxPeakPressure.Text), 0.2)
@@ -216,6 +220,7 @@ Public Class JobTests
                                                       view.GridView.Rows(8).Cells(1).Value = True
                                                       view.GridView.Rows(5).Cells(1).Value = False
                                                       view.TextBoxPolyIndex.Text = "1.3"
+                                                      view.TextBoxInjectAngle.Text = ""
                                                       view.ButtonOK.PerformClick()
                                                   End Sub)
                        form.ButtonView.PerformClick()
@@ -223,6 +228,8 @@ Public Class JobTests
                        ' The modal dialog's end gives the main window back its input.
                        Assert.True(form.Enabled, "the main window stays disabled after OK")
                        Assert.Equal(1.3, CombustionData.Np)
+                       ' An empty injection angle counts as none.
+                       Assert.Equal("Start of Ignition", form.LabelSOI.Text)
                        Dim names = MainChartSeries(form)
                        Assert.Equal({"Pressure 1 ← (bar)", "Burn Fraction, Xb → (%)"}, names)
                        Dim burn = form.ChartPressureVsCrankAngle.Series(1)
@@ -248,6 +255,17 @@ Public Class JobTests
                    Assert.InRange(form.ChartPressureVsCrankAngle.Series(0).Points.Count, 3 * oneCycle - 3, 3 * oneCycle + 3)
                    form.TrackStart.Value = 4
                    Assert.Equal("4", form.TBStartCyc.Text)
+                   ' Text that is not a number keeps the count and start shown.
+                   form.TBNumCyc.Text = "abc"
+                   Ui.Raise(form.TBNumCyc, "OnValidated", EventArgs.Empty)
+                   Assert.Equal("3", form.TBNumCyc.Text)
+                   form.TBStartCyc.Text = ""
+                   Ui.Raise(form.TBStartCyc, "OnValidated", EventArgs.Empty)
+                   Assert.Equal("4", form.TBStartCyc.Text)
+                   ' A start past the last one the track bar allows is kept to it.
+                   form.TBStartCyc.Text = "99"
+                   Ui.Raise(form.TBStartCyc, "OnValidated", EventArgs.Empty)
+                   Assert.Equal(form.TrackStart.Maximum.ToString(), form.TBStartCyc.Text)
 
                    Ui.Click(form.CBAvg)
                    Assert.InRange(form.ChartPressureVsCrankAngle.Series(0).Points.Count, oneCycle - 3, oneCycle + 3)
@@ -286,6 +304,8 @@ Public Class JobTests
                    AddHandler chart.Invalidated, Sub() repainted = True
                    Ui.WhenShown(Of FormFormatAxis)(Sub(dialog)
                                                        repainted = False
+                                                       ' An emptied box sets its bound to automatic.
+                                                       dialog.TextBoxMinimum.Text = ""
                                                        dialog.TextBoxMaximum.Text = "50"
                                                        dialog.TextBoxMaximum.Modified = True
                                                        Ui.Raise(dialog.TextBoxMaximum, "OnValidated", EventArgs.Empty)
@@ -297,6 +317,7 @@ Public Class JobTests
                    Ui.Raise(chart, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, chart.Height \ 2, 0))
 
                    Assert.Equal(50, chart.ChartAreas(0).AxisY.Maximum)
+                   Assert.True(Double.IsNaN(chart.ChartAreas(0).AxisY.Minimum))
                    Assert.True(chart.ChartAreas(0).AxisY.MajorGrid.Enabled)
                End Sub)
     End Sub
@@ -321,6 +342,16 @@ Public Class JobTests
                    Assert.Equal(series(0).Points(99).XValue, Number(row(0)), 6)
                    Assert.Equal(series(0).Points(99).YValues(0), Number(row(1)), 6)
                    Assert.Equal(series(1).Points(99).YValues(0), Number(row(2)), 6)
+
+                   ' The raw-signal chart exports its own series.
+                   Dim raw = form.ChartRawVsTime
+                   Ui.Raise(raw, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, raw.Width \ 2, raw.Height \ 2, 0))
+                   export = Path.Combine(Ui.NewFolder(), "raw.csv")
+                   AnswerFileDialog(export)
+                   Ui.Raise(raw.ContextMenuStrip, "OnClick", EventArgs.Empty)
+                   lines = File.ReadAllLines(export)
+                   Assert.Equal("Crank Angle (deg) ,Pressure1,Index, ", lines(0))
+                   Assert.Equal(raw.Series(0).Points.Count + 1, lines.Length)
                End Sub)
     End Sub
 
@@ -343,8 +374,10 @@ Public Class JobTests
                        Assert.Equal(1, graph.ChartGraph.Series.Count)
                        Assert.InRange(graph.ChartGraph.Series(0).Points.Count, 2 * 700, 2 * 740)
                    Next
-                   ' Burn fraction runs from 0 to 100.
-                   Assert.Contains(graphs, Function(g) g.ChartGraph.Series(0).Points.Max(Function(p) p.YValues(0)) = 100)
+                   ' The PV window plots pressure against the cylinder volume.
+                   Dim pv = CType(Ui.Member(form, "pressureVsVolumeGraphForm"), FormGraph).ChartGraph.Series(0).Points
+                   Assert.Equal(Signal.SyntheticEngine.VolumeAt(180), pv.Max(Function(p) p.XValue), 7)
+                   Assert.Equal(Signal.PeakPressure(), pv.Max(Function(p) p.YValues(0)), 0.2)
                    graphs.ForEach(Sub(g) g.Close())
                End Sub)
     End Sub

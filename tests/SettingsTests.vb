@@ -23,7 +23,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub PulsesPerRevolutionThatIsNotAPositiveNumberBecomesOne()
+    Public Sub PulsesPerRevolutionThatIsNotAPositiveNumberAndCycleCountThatIsNotANumberBecomeOne()
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm(Nothing)
                    Configure(form, Sub(dialog)
@@ -34,6 +34,10 @@ Public Class SettingsTests
                                            Assert.Equal("1", dialog.TextBoxPulsePerRevolution.Text)
                                            Assert.Equal("22", dialog.TextBoxNumberOfSample.Text)
                                        Next
+                                       dialog.TextBoxNumberOfCycle.Text = "abc"
+                                       Ui.Raise(dialog.TextBoxNumberOfCycle, "OnLeave", EventArgs.Empty)
+                                       Assert.Equal("1", dialog.TextBoxNumberOfCycle.Text)
+                                       Assert.Equal("4", dialog.TextBoxNumberOfSample.Text)
                                    End Sub, ok:=False)
                End Sub)
     End Sub
@@ -56,6 +60,10 @@ Public Class SettingsTests
                                        dialog.TBCV.Text = "50"
                                        Ui.Raise(dialog.TBCV, "OnLeave", EventArgs.Empty)
                                        Assert.Equal("Cylinder Displacement :500 cc", dialog.ToolTip1.GetToolTip(dialog.TextBoxBore))
+                                       Assert.Equal("CompressionRatio :11", dialog.ToolTip1.GetToolTip(dialog.TBCV))
+                                       ' A zero chamber has no ratio: the tips stay.
+                                       dialog.TBCV.Text = "0"
+                                       Ui.Raise(dialog.TBCV, "OnLeave", EventArgs.Empty)
                                        Assert.Equal("CompressionRatio :11", dialog.ToolTip1.GetToolTip(dialog.TBCV))
                                    End Sub, ok:=False)
                End Sub)

@@ -6,7 +6,7 @@ Imports ApplicationCombustionAnalysis
 Public Class ViewTests
 
     <Fact>
-    Public Sub FilterValuesOutsideZeroToOneResetToZero()
+    Public Sub FilterValuesOutsideZeroToOneResetToZeroAndAxesOtherThanOneOrTwoToOne()
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm(Nothing)
                    Dim view = CType(Ui.Member(form, "FormView"), GraphView)
@@ -22,6 +22,10 @@ Public Class ViewTests
                    ' The volume row has no filter.
                    view.GridView.Rows(4).Cells(4).Value = "0.5"
                    Assert.Equal(0, CDbl(view.GridView.Rows(4).Cells(4).Value))
+
+                   ' Text in the axis column falls back to the primary axis.
+                   view.GridView.Rows(8).Cells(5).Value = "abc"
+                   Assert.Equal(1, CInt(view.GridView.Rows(8).Cells(5).Value))
                End Sub)
     End Sub
 
