@@ -482,7 +482,7 @@ Public Structure CombustionData
             ' cleared so this happens once.
             FormCombustionAnalysis.P1Z = Math.Round(pressure1Array.Min, 3)
             FormCombustionAnalysis.AutoZeroVoltage = CheckState.Unchecked
-            Configurations.TBZP1.Text = FormCombustionAnalysis.P1Z * 1000.ToString("F0")
+            Configurations.TBZP1.Text = (FormCombustionAnalysis.P1Z * 1000).ToString("F0")
             Debug.WriteLine(" Auto Zero ZERO VOLTAGE: " & Str(pressure1Array.Min * 1000))
         End If
 
@@ -885,7 +885,7 @@ Public Structure CombustionData
     End Function
 
     Public Function CompPressure(intakePress As Double, Vbdc As Double, Vnow As Double) As Double
-        Return intakePress * ((1 / Vnow) ^ Np)
+        Return intakePress * ((Vbdc / Vnow) ^ Np)
 
     End Function
 
@@ -1182,9 +1182,9 @@ Public Structure CombustionData
     Public Function CyclesInRange(range As CycleRange) As List(Of Cycle)
 
         ' With no cycles, Start becomes −1 and GetRange throws. A count running past the end is
-        ' cut to one cycle, not to the cycles that remain.
+        ' cut to the cycles that remain.
         If range.Start > (Cycles.Count - 1) Then range.Start = Cycles.Count - 1
-        If range.NumberOfCycle > (Cycles.Count - range.Start) Then range.NumberOfCycle = 1
+        If range.NumberOfCycle > (Cycles.Count - range.Start) Then range.NumberOfCycle = Cycles.Count - range.Start
 
         Return Cycles.GetRange(range.Start, range.NumberOfCycle)
 

@@ -35,7 +35,8 @@ Public Class Configurations
     Public DAQReady As String = "DAQ ready"
 
     Private Sub PictureBox1_Layout(sender As Object, e As LayoutEventArgs) Handles PictureBoxEngine.Layout
-        Me.PictureBoxEngine.Image = My.Resources.ResourceManager.GetObject("EngineGeometry")
+        ' The picture is loaded once; each layout pass would otherwise load another copy.
+        If Me.PictureBoxEngine.Image Is Nothing Then Me.PictureBoxEngine.Image = My.Resources.ResourceManager.GetObject("EngineGeometry")
     End Sub
 
     Private Sub ButtonConfigurations_Click(sender As Object, e As EventArgs) Handles ButtonConfigurationsOk.Click, ButtonConfigurationsCancel.Click

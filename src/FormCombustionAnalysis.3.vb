@@ -96,7 +96,7 @@ Partial Public Class FormCombustionAnalysis
     Private Sub UpdateGraphData(ByVal Graph As Graphs)
         ChartDidPainted = False
 
-        If (ChartStartCycle > CombustionData.AllCycles.Count And CombustionData.AllCycles.Count <> 0) Then
+        If (ChartStartCycle >= CombustionData.AllCycles.Count And CombustionData.AllCycles.Count <> 0) Then
             ChartStartCycle = CombustionData.AllCycles.Count - 1
             TBStartCyc.Text = ChartStartCycle
         End If
@@ -341,9 +341,12 @@ Partial Public Class FormCombustionAnalysis
 
     Private Sub LoadSavedConfiguration(ByVal filePath As String)
         If File.Exists(filePath) Then
-            Dim fileStream As System.IO.Stream = File.OpenRead(filePath)
             Dim binaryFormatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim settings As Settings = CType(binaryFormatter.Deserialize(fileStream), Settings)
+            Dim settings As Settings
+            ' The file is closed even when it cannot be read as settings.
+            Using fileStream As System.IO.Stream = File.OpenRead(filePath)
+                settings = CType(binaryFormatter.Deserialize(fileStream), Settings)
+            End Using
             ApplicationSettings = settings
 
             With ApplicationSettings
@@ -382,8 +385,6 @@ Partial Public Class FormCombustionAnalysis
                 If (TimeSampleSize < 100) Then
                     TimeSampleSize = 20000
                 End If
-
-                fileStream.Close()
             End With
         Else
             Encoder = New Encoder(77, 350, 2)

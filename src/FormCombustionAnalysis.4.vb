@@ -514,7 +514,7 @@ Partial Public Class FormCombustionAnalysis
             Dim minSplitDistance As Integer = container.Height - 13
             While container.SplitterDistance < minSplitDistance
 
-                If container.SplitterDistance + verticleoffset < container.Height Then
+                If container.SplitterDistance + verticleoffset < minSplitDistance Then
                     container.SplitterDistance += verticleoffset
                 Else
                     container.SplitterDistance = minSplitDistance

@@ -567,6 +567,7 @@ Public Class darkChart
             formatAxis = New FormFormatAxis
             updateFormatAxisForm()
             formatAxis.ShowDialog()
+            formatAxis.Dispose()
 
         End If
     End Sub
@@ -576,10 +577,12 @@ Public Class darkChart
             Dim ht As HitTestResult = chart.HitTest(e.X, e.Y)
             Dim exportDataMenuItem As New ToolStripMenuItem
             exportDataMenuItem.Text = "Export graph series data"
-            chartContextMenuStrip.Items.Add(exportDataMenuItem)
+            If chartContextMenuStrip.Items.Count = 0 Then chartContextMenuStrip.Items.Add(exportDataMenuItem)
             ' The menu is attached only when the right click hits the plotting area.
             If ht.ChartElementType = ChartElementType.PlottingArea Then
                 chart.ContextMenuStrip = chartContextMenuStrip
+            Else
+                chart.ContextMenuStrip = Nothing
             End If
         End If
 
@@ -732,6 +735,7 @@ Public Class darkChart
             Else
                 .CheckBoxShowGridLine.CheckState = CheckState.Unchecked
             End If
+            ShowGridLine = axisToUpdateFormat.MajorGrid.Enabled
 
         End With
     End Sub
@@ -748,8 +752,8 @@ Public Class darkChart
             axisToUpdateFormat.Maximum = textBoxValue(.TextBoxMaximum)
             axisToUpdateFormat.Interval = textBoxValue(.TextBoxInterval)
 
-            ' ShowGridLine is shared by all axes and comes from the last checkbox change, not from
-            ' the axis being edited.
+            ' ShowGridLine follows the edited axis's grid when the dialog is filled, then its
+            ' checkbox.
             If ShowGridLine Then
                 axisToUpdateFormat.MinorGrid.Interval = textBoxValue(.TextBoxInterval)
                 axisToUpdateFormat.MinorGrid.LineColor = axisColor
