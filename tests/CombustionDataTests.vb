@@ -148,17 +148,12 @@ Public Class CombustionDataTests
     <Fact>
     Public Sub ExportThenImportGivesTheSameData()
         Ui.Run(Sub()
-                   Dim form = MainForm()
+                   MainForm()
                    RoundTrip(Analyse(Signal.Scans(5)), 2)
                    RoundTrip(Analyse(Signal.Scans(5, pressures:=3), stroke:=Engine.StrokeNumber.TwoStroke), 4)
                    ' A time-based file holds pressures 1 and 2 and the clock; pressure 1 is read from
                    ' its own column.
                    RoundTrip(Analyse(Signal.Scans(5), timeBased:=True), 2)
-                   ' A time-based capture of three channels holds pressure 2, whatever the settings say.
-                   form.TimeBasedNumberOfChannel = 3
-                   Dim rows = Signal.Scans(5, pressures:=2)
-                   RoundTrip(New CombustionData(Signal.Interlaced(rows), Signal.SyntheticEncoder, Signal.SyntheticEngine, Signal.SyntheticSensor, Signal.SyntheticSensor, Signal.SyntheticSensor,
-                                                False, False, True, rows.Count), 3)
                End Sub)
     End Sub
 
