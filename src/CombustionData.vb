@@ -372,7 +372,7 @@ Public Structure CombustionData
         Dim indexPulseWindow As Integer
         Dim lastIndexPosition As Integer
         Dim dataCountSinceIndex As Integer
-        Dim test1 As Double
+        Dim firstClockCount As Double
 
         For i As Integer = 0 To interlacedArray.Length - 1
 
@@ -487,11 +487,11 @@ Public Structure CombustionData
         End If
 
         ' ADJUST INDEX CRANK ANGLE AFTER CHANGE TO BOTTOM DEAD CENTER
-        test1 = clockArray.First * 1000
+        firstClockCount = clockArray.First * 1000
         ' Each pass prepends one clock value and drops the last, so the length still matches the
         ' pressure lists. The clock is delayed by about (360 − index angle Mod 360)/360 of a
         ' revolution. Example: index angle 90 with 1000 per revolution shifts it by 751 samples.
-        For t5 As Integer = CInt(test1) To CInt(test1 - Math.Round((360 - Me.Encoder.CrankAngleOfIndexPulse Mod 360) / 360 * Me.DatasPerRevolution)) Step -1
+        For t5 As Integer = CInt(firstClockCount) To CInt(firstClockCount - Math.Round((360 - Me.Encoder.CrankAngleOfIndexPulse Mod 360) / 360 * Me.DatasPerRevolution)) Step -1
             If t5 > -1 Then
                 clockArray.Insert(0, (t5 - 1) / 1000)
             Else
@@ -1001,15 +1001,15 @@ Public Structure CombustionData
                 ' row 0 and is not reset between the two passes.
                 Dim originalValue As Double = GetStructValue(copyDataRow, filterColumns(z))
                 Dim filterValue As Double = GetStructValue(filter, filterColumns(z))
-                ' SetStructValue2 writes back only Pressure1–3, CombustionTemperature,
+                ' SetStructValue writes back only Pressure1–3, CombustionTemperature,
                 ' BurnFraction and HeatReleaseRate. A nonzero weight on any other column changes
                 ' nothing.
                 Dim cycleValue As Double = GetStructValue(cycle.DataRows(looper), filterColumns(z))
 
                 'NOW FILTERNG FORWARD AND BACKWARD LOOPER
-                SetStructValue2(copyDataRow, filterColumns(z), (originalValue * filterValue) + cycleValue - (cycleValue * filterValue))
+                SetStructValue(copyDataRow, filterColumns(z), (originalValue * filterValue) + cycleValue - (cycleValue * filterValue))
                 ' set structure value of FORWARD
-                SetStructValue2(reversedDataRow, filterColumns(z), (originalValue * filterValue) + cycleValue - (cycleValue * filterValue))
+                SetStructValue(reversedDataRow, filterColumns(z), (originalValue * filterValue) + cycleValue - (cycleValue * filterValue))
 
 
 
@@ -1199,7 +1199,7 @@ Public Structure CombustionData
 
     End Function
 
-    Private Shared Sub SetStructValue2(ByRef _datarow As DataRow, fieldName As String, newFieldValue As Double)
+    Private Shared Sub SetStructValue(ByRef _datarow As DataRow, fieldName As String, newFieldValue As Double)
         ' DataRow is a structure, so the change is made on a copy and written back through ByRef.
         Dim myDataRow As DataRow = _datarow
         If "Pressure1" = fieldName Then

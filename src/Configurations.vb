@@ -34,7 +34,7 @@ Public Class Configurations
     Public DAQNotFound As String = "DAQ not found"
     Public DAQReady As String = "DAQ ready"
 
-    Private Sub PictureBox1_Layout(sender As Object, e As LayoutEventArgs) Handles PictureBoxEngine.Layout
+    Private Sub PictureBoxEngine_Layout(sender As Object, e As LayoutEventArgs) Handles PictureBoxEngine.Layout
         ' The picture is loaded once; each layout pass would otherwise load another copy.
         If Me.PictureBoxEngine.Image Is Nothing Then Me.PictureBoxEngine.Image = My.Resources.ResourceManager.GetObject("EngineGeometry")
     End Sub

@@ -62,7 +62,7 @@ Partial Public Class FormCombustionAnalysis
                 End If
         End Select
     End Sub
-    Private Sub ChartPressureVsTime_Click(sender As Object, e As EventArgs) Handles ChartRawVsTime.Click
+    Private Sub ChartRawVsTime_Click(sender As Object, e As EventArgs) Handles ChartRawVsTime.Click
         'flush mouse cursor of auto-scroll
         ChartRawVsTime.Focus()
     End Sub
@@ -209,7 +209,7 @@ Partial Public Class FormCombustionAnalysis
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CBAutoAlign.CheckedChanged
+    Private Sub CBAutoAlign_CheckedChanged(sender As Object, e As EventArgs) Handles CBAutoAlign.CheckedChanged
 
     End Sub
 
@@ -227,7 +227,7 @@ Partial Public Class FormCombustionAnalysis
         End If
     End Sub
 
-    Private Sub TBind_TextChanged(sender As Object, e As EventArgs) Handles TBPin.TextChanged
+    Private Sub TBPin_TextChanged(sender As Object, e As EventArgs) Handles TBPin.TextChanged
         ' Writing "0" raises this event once more, so Pin is never taken from an empty box.
         If TBPin.Text = "" Then TBPin.Text = "0"
         ' Val reads only the leading number, e.g. "12.5bar" gives 12.5 and "abc" gives 0.

@@ -445,7 +445,7 @@ Partial Public Class FormCombustionAnalysis
     ''' This handles both charts. ButtonRunOnce_Click starts capture directly only once a chart has
     ''' painted.
     ''' </summary>
-    Private Sub ChartPressureVsCrankAngle_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ChartRawVsTime.Paint, ChartPressureVsCrankAngle.Paint
+    Private Sub Charts_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ChartRawVsTime.Paint, ChartPressureVsCrankAngle.Paint
         Debug.WriteLine("painted")
         ChartDidPainted = True
     End Sub
@@ -665,7 +665,7 @@ Partial Public Class FormCombustionAnalysis
         pressureVsVolumeGraphForm.updateGraph(CombustionData.DataColumnInRange(CombustionData.DataColumn.Pressure1, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}), CombustionData.DataColumnInRange(CombustionData.DataColumn.Volume, New CombustionData.CycleRange With {.Start = 0, .NumberOfCycle = 2}), "Volume, m3")
     End Sub
 
-    Private Sub ButtonSelectOutputFile_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSelectFileAndSave.Click
+    Private Sub ButtonSelectFileAndSave_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSelectFileAndSave.Click
         Dim dialog As New SaveFileDialog
         With dialog
 

@@ -572,7 +572,7 @@ Public Class darkChart
         End If
     End Sub
 
-    Private Sub Chart1_MouseClick(sender As Object, e As MouseEventArgs) Handles chart.MouseClick
+    Private Sub chart_MouseClick(sender As Object, e As MouseEventArgs) Handles chart.MouseClick
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             Dim ht As HitTestResult = chart.HitTest(e.X, e.Y)
             Dim exportDataMenuItem As New ToolStripMenuItem
