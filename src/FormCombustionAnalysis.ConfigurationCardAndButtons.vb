@@ -598,21 +598,21 @@ Partial Public Class FormCombustionAnalysis
                 ' the filter applies to. Any other value, unknown column or conversion error
                 ' resets the cell to 0.
                 If filterValue > 0 And filterValue < 1 Then
-                    If .Cells(6).Value = CombustionData.DataColumn.Pressure1 Then
+                    If .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.Pressure1 Then
                         Filter.Pressure1 = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.Pressure2 Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.Pressure2 Then
                         Filter.Pressure2 = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.Pressure3 Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.Pressure3 Then
                         Filter.Pressure3 = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.CombustionTemperature Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.CombustionTemperature Then
                         Filter.CombustionTemperature = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.PressureRise Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.PressureRise Then
                         Filter.PressureRise = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.RateOfPressureRise Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.RateOfPressureRise Then
                         Filter.RateOfPressureRise = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.HeatReleaseRate Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.HeatReleaseRate Then
                         Filter.HeatReleaseRate = filterValue
-                    ElseIf .Cells(6).Value = CombustionData.DataColumn.BurnFraction Then
+                    ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.BurnFraction Then
                         Filter.BurnFraction = filterValue
                     Else
                         FormView.GridView.Rows.Item(row).Cells(column).Value = 0

@@ -198,56 +198,56 @@ Partial Public Class FormCombustionAnalysis
         ' order, not the order of these settings.
         If (Not ConfigurationManager.AppSettings.Get("FilterPressure1") = 0) Then
             Filter.Pressure1 = CDbl(ConfigurationManager.AppSettings.Get("FilterPressure1"))
-            FormView.GridView.Rows(0).Cells(4).Value = Filter.Pressure1
+            FormView.GridView.Rows(0).Cells(GraphView.ColumnHeader.Filter).Value = Filter.Pressure1
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterPressure2") = 0) Then
             Filter.Pressure2 = CDbl(ConfigurationManager.AppSettings.Get("FilterPressure2"))
-            FormView.GridView.Rows(1).Cells(4).Value = Filter.Pressure2
+            FormView.GridView.Rows(1).Cells(GraphView.ColumnHeader.Filter).Value = Filter.Pressure2
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterPressure3") = 0) Then
             Filter.Pressure3 = CDbl(ConfigurationManager.AppSettings.Get("FilterPressure3"))
-            FormView.GridView.Rows(2).Cells(4).Value = Filter.Pressure3
+            FormView.GridView.Rows(2).Cells(GraphView.ColumnHeader.Filter).Value = Filter.Pressure3
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterPressureRise") = 0) Then
             Filter.PressureRise = CDbl(ConfigurationManager.AppSettings.Get("FilterPressureRise"))
-            FormView.GridView.Rows(3).Cells(4).Value = Filter.PressureRise
+            FormView.GridView.Rows(3).Cells(GraphView.ColumnHeader.Filter).Value = Filter.PressureRise
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterPressureRR") = 0) Then
             Filter.RateOfPressureRise = CDbl(ConfigurationManager.AppSettings.Get("FilterPressureRR"))
-            FormView.GridView.Rows(7).Cells(4).Value = Filter.RateOfPressureRise
+            FormView.GridView.Rows(7).Cells(GraphView.ColumnHeader.Filter).Value = Filter.RateOfPressureRise
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterTemperature") = 0) Then
             Filter.CombustionTemperature = CDbl(ConfigurationManager.AppSettings.Get("FilterTemperature"))
-            FormView.GridView.Rows(6).Cells(4).Value = Filter.CombustionTemperature
+            FormView.GridView.Rows(6).Cells(GraphView.ColumnHeader.Filter).Value = Filter.CombustionTemperature
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterHeatReleaseRate") = 0) Then
             Filter.HeatReleaseRate = CDbl(ConfigurationManager.AppSettings.Get("FilterHeatReleaseRate"))
-            FormView.GridView.Rows(9).Cells(4).Value = Filter.HeatReleaseRate
+            FormView.GridView.Rows(9).Cells(GraphView.ColumnHeader.Filter).Value = Filter.HeatReleaseRate
         End If
         If (Not ConfigurationManager.AppSettings.Get("FilterBurnFraction") = 0) Then
             Filter.BurnFraction = CDbl(ConfigurationManager.AppSettings.Get("FilterBurnFraction"))
-            FormView.GridView.Rows(8).Cells(4).Value = Filter.BurnFraction
+            FormView.GridView.Rows(8).Cells(GraphView.ColumnHeader.Filter).Value = Filter.BurnFraction
         End If
 
         ' Comparing a String with Nothing in VB also matches an empty string, so both missing and
         ' blank names leave the grid cell unchanged.
         If (Not ConfigurationManager.AppSettings.Get("NamePressure1") = Nothing) Then
-            FormView.GridView.Rows(0).Cells(0).Value = ConfigurationManager.AppSettings.Get("NamePressure1")
+            FormView.GridView.Rows(0).Cells(GraphView.ColumnHeader.Name).Value = ConfigurationManager.AppSettings.Get("NamePressure1")
         End If
         If (Not ConfigurationManager.AppSettings.Get("NamePressure2") = Nothing) Then
-            FormView.GridView.Rows(1).Cells(0).Value = ConfigurationManager.AppSettings.Get("NamePressure2")
+            FormView.GridView.Rows(1).Cells(GraphView.ColumnHeader.Name).Value = ConfigurationManager.AppSettings.Get("NamePressure2")
         End If
         If (Not ConfigurationManager.AppSettings.Get("NamePressure3") = Nothing) Then
-            FormView.GridView.Rows(2).Cells(0).Value = ConfigurationManager.AppSettings.Get("NamePressure3")
+            FormView.GridView.Rows(2).Cells(GraphView.ColumnHeader.Name).Value = ConfigurationManager.AppSettings.Get("NamePressure3")
         End If
         If (Not ConfigurationManager.AppSettings.Get("UnitPressure1") = Nothing) Then
-            FormView.GridView.Rows(0).Cells(2).Value = ConfigurationManager.AppSettings.Get("UnitPressure1")
+            FormView.GridView.Rows(0).Cells(GraphView.ColumnHeader.Unit).Value = ConfigurationManager.AppSettings.Get("UnitPressure1")
         End If
         If (Not ConfigurationManager.AppSettings.Get("UnitPressure2") = Nothing) Then
-            FormView.GridView.Rows(1).Cells(2).Value = ConfigurationManager.AppSettings.Get("UnitPressure2")
+            FormView.GridView.Rows(1).Cells(GraphView.ColumnHeader.Unit).Value = ConfigurationManager.AppSettings.Get("UnitPressure2")
         End If
         If (Not ConfigurationManager.AppSettings.Get("UnitPressure3") = Nothing) Then
-            FormView.GridView.Rows(2).Cells(2).Value = ConfigurationManager.AppSettings.Get("UnitPressure3")
+            FormView.GridView.Rows(2).Cells(GraphView.ColumnHeader.Unit).Value = ConfigurationManager.AppSettings.Get("UnitPressure3")
         End If
         ' And then fianlly, we need to configure device detection since end user might need to remove or add daq for specific ports. If user plug out the daq and plug in again, we will detect the device number automatically, means it is not fixed and need to be detected by code if user accidentally removed it. 
 
@@ -261,10 +261,10 @@ Partial Public Class FormCombustionAnalysis
         Me.ChartStartCycle = 1
 
         ' Rows 0 and 5 are always enabled, while rows 1 and 2 follow the sensor flags.
-        FormView.GridView.Rows(0).Cells(1).Value = True
-        FormView.GridView.Rows(1).Cells(1).Value = IsPressureSensor2Enabled
-        FormView.GridView.Rows(2).Cells(1).Value = IsPressureSensor3Enabled
-        FormView.GridView.Rows(5).Cells(1).Value = True
+        FormView.GridView.Rows(0).Cells(GraphView.ColumnHeader.View).Value = True
+        FormView.GridView.Rows(1).Cells(GraphView.ColumnHeader.View).Value = IsPressureSensor2Enabled
+        FormView.GridView.Rows(2).Cells(GraphView.ColumnHeader.View).Value = IsPressureSensor3Enabled
+        FormView.GridView.Rows(5).Cells(GraphView.ColumnHeader.View).Value = True
         ' These text boxes are filled after the configuration overrides so that they show the
         ' values actually in use.
         FormView.TextBoxPolyIndex.Text = CStr(CombustionData.Np)

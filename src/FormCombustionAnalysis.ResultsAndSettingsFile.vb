@@ -172,30 +172,30 @@ Partial Public Class FormCombustionAnalysis
                         .Series.Clear()
 
                         For i = 0 To FormView.GridView.Rows.Count - 1
-                            If FormView.GridView.Rows(i).Cells(1).Value = True Then
-                                Dim seriesName As String = FormView.GridView.Rows(i).Cells(0).Value
-                                If FormView.GridView.Rows(i).Cells(5).Value = 1 Then
+                            If FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.View).Value = True Then
+                                Dim seriesName As String = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Name).Value
+                                If FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Axis).Value = 1 Then
                                     seriesName += " ← ("
                                 End If
-                                If FormView.GridView.Rows(i).Cells(5).Value = 2 Then
+                                If FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Axis).Value = 2 Then
                                     seriesName += " → ("
                                 End If
-                                If FormView.GridView.Rows(i).Cells(3).Value <> 1 Then
-                                    seriesName += FormView.GridView.Rows(i).Cells(3).Value
+                                If FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Scale).Value <> 1 Then
+                                    seriesName += FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Scale).Value
                                 End If
-                                seriesName = seriesName + FormView.GridView.Rows(i).Cells(2).Value + ")"
+                                seriesName = seriesName + FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Unit).Value + ")"
 
                                 .Series.Add(seriesName)
-                                .Series(.Series.Count - 1).YAxisType = FormView.GridView.Rows(i).Cells(5).Value - 1
+                                .Series(.Series.Count - 1).YAxisType = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Axis).Value - 1
 
-                                Dim indexColumn As Double = FormView.GridView.Rows(i).Cells(3).Value
+                                Dim indexColumn As Double = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Scale).Value
 
                                 Dim x, y As New List(Of Double)
 
                                 If IsAverageSelected Then
                                     If CombustionData.IsAverageAvailable Then
                                         x = CombustionData.DataColumnInAveragedCycle(CombustionData.DataColumn.CrankAngle)
-                                        For Each value As Double In CombustionData.DataColumnInAveragedCycle(FormView.GridView.Rows(i).Cells(6).Value)
+                                        For Each value As Double In CombustionData.DataColumnInAveragedCycle(FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Formula).Value)
                                             y.Add(value / indexColumn)
                                         Next
                                     Else
@@ -204,7 +204,7 @@ Partial Public Class FormCombustionAnalysis
                                     End If
                                 Else
                                     x = CombustionData.DataColumnInRange(CombustionData.DataColumn.CrankAngle, New CombustionData.CycleRange With {.Start = firstCycle, .NumberOfCycle = numberOfCycle})
-                                    For Each value As Double In CombustionData.DataColumnInRange(FormView.GridView.Rows(i).Cells(6).Value, New CombustionData.CycleRange With {.Start = firstCycle, .NumberOfCycle = numberOfCycle})
+                                    For Each value As Double In CombustionData.DataColumnInRange(FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Formula).Value, New CombustionData.CycleRange With {.Start = firstCycle, .NumberOfCycle = numberOfCycle})
                                         y.Add(value / indexColumn)
                                     Next
                                 End If

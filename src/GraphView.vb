@@ -18,16 +18,16 @@ Public Class GraphView
 
    Private Sub DefaultGraphPropertise()
       'Name, view, unit, scale, filter, axis, formula, color, line
-      AddGraph("Pressure 1", "bar", 1.0, 0.0, AxisPrimary, 5, 1, 1)
-      AddGraph("Pressure 2", "bar", 1.0, 0.0, AxisPrimary, 6, 1, 1)
-      AddGraph("Pressure 3", "bar", 1.0, 0.0, AxisPrimary, 7, 1, 1)
-      AddGraph("Pressure Rise 1", "bar", 1.0, 0.0, AxisSecondary, 10, 1, 1)
-      AddGraph("Volume", "m3", 1.0, 0.0, AxisSecondary, 9, 1, 1)
-      AddGraph("Compression Pressure", "bar", 1.0, 0.0, AxisPrimary, 11, 1, 1)
-      AddGraph("Combustion Temperature", "Kelvin", 1.0, 0.0, AxisSecondary, 12, 1, 1)
-      AddGraph("Rate of Pressure Rise 1", "bar/deg", 1.0, 0.0, AxisPrimary, 13, 1, 1)
-      AddGraph("Burn Fraction, Xb", "%", 1.0, 0.9, AxisSecondary, 14, 1, 1)
-      AddGraph("Heat Release Rate", "kJ/deg", 1.0, 0.0, AxisSecondary, 15, 1, 1)
+      AddGraph("Pressure 1", "bar", 1.0, 0.0, AxisPrimary, CombustionData.DataColumn.Pressure1, 1, 1)
+      AddGraph("Pressure 2", "bar", 1.0, 0.0, AxisPrimary, CombustionData.DataColumn.Pressure2, 1, 1)
+      AddGraph("Pressure 3", "bar", 1.0, 0.0, AxisPrimary, CombustionData.DataColumn.Pressure3, 1, 1)
+      AddGraph("Pressure Rise 1", "bar", 1.0, 0.0, AxisSecondary, CombustionData.DataColumn.PressureRise, 1, 1)
+      AddGraph("Volume", "m3", 1.0, 0.0, AxisSecondary, CombustionData.DataColumn.Volume, 1, 1)
+      AddGraph("Compression Pressure", "bar", 1.0, 0.0, AxisPrimary, CombustionData.DataColumn.CompressionPressure, 1, 1)
+      AddGraph("Combustion Temperature", "Kelvin", 1.0, 0.0, AxisSecondary, CombustionData.DataColumn.CombustionTemperature, 1, 1)
+      AddGraph("Rate of Pressure Rise 1", "bar/deg", 1.0, 0.0, AxisPrimary, CombustionData.DataColumn.RateOfPressureRise, 1, 1)
+      AddGraph("Burn Fraction, Xb", "%", 1.0, 0.9, AxisSecondary, CombustionData.DataColumn.BurnFraction, 1, 1)
+      AddGraph("Heat Release Rate", "kJ/deg", 1.0, 0.0, AxisSecondary, CombustionData.DataColumn.HeatReleaseRate, 1, 1)
    End Sub
 
    Private Sub AddGraph(_Name As String, _Unit As String, _Scale As Double, _filter As Double, _Axis As Integer, _Formula As Integer, _Colour As Integer, _Line As Integer)
@@ -41,13 +41,13 @@ Public Class GraphView
       ' inserted at index 1 makes seven, so column indexes match ColumnHeader order.
       GridView.ColumnCount = [Enum].GetNames(GetType(ColumnHeader)).Length - 1
       Dim ColumnView As New DataGridViewCheckBoxColumn()
-      GridView.Columns.Insert(1, ColumnView)
-      GridView.Columns(0).Width = 200
-      GridView.Columns(1).Width = 50
+      GridView.Columns.Insert(ColumnHeader.View, ColumnView)
+      GridView.Columns(ColumnHeader.Name).Width = 200
+      GridView.Columns(ColumnHeader.View).Width = 50
       ' The narrowest width keeps the Formula number out of sight while it stays in the row. The
       ' framework takes a width below MinimumWidth as MinimumWidth; Mono throws, so it is asked
       ' for directly.
-      GridView.Columns(6).Width = GridView.Columns(6).MinimumWidth
+      GridView.Columns(ColumnHeader.Formula).Width = GridView.Columns(ColumnHeader.Formula).MinimumWidth
       For index As Integer = 0 To GridView.ColumnCount - 1
          GridView.Columns(index).Name = [Enum].GetName(GetType(ColumnHeader), index)
       Next
@@ -98,8 +98,8 @@ Public Class GraphView
    Private IsRaisingFilterValueChanged As Boolean
 
    Private Sub GridView_CellUpdate(sender As Object, e As DataGridViewCellEventArgs) Handles GridView.CellLeave, GridView.CellEnter, GridView.CellValueChanged
-      Const ColumnAxis = 5
-      Const ColumnFilter = 4
+      Const ColumnAxis = ColumnHeader.Axis
+      Const ColumnFilter = ColumnHeader.Filter
       If e.ColumnIndex = ColumnFilter Then
          If IsRaisingFilterValueChanged Then Return
          IsRaisingFilterValueChanged = True
