@@ -212,7 +212,6 @@ Public Structure CombustionData
 
         Dim Pmax As Single
         Dim PminNow As Single
-        Dim Pint As Single
         Dim PnTix(PressureVoltage1.Count) As Single
         Dim Nexc As Integer
         Dim t1 As Integer
@@ -319,13 +318,13 @@ Public Structure CombustionData
                         & " MINP " & PminNow.ToString("F2") & " At " & Str(MnPi) & " of " & Str(MaxTix) & " points. Fisrt Whole: " & Str(FirstCycWhole))
 
         'Find deltaCAngle
-        Me.deltaCAngle = 720 / DatasPerRevolution
+        deltaCAngle = 720 / DatasPerRevolution
 
         ' deltaCAngle, set just above, is twice the 360/DatasPerRevolution step between samples.
         ' This matches the central differences in HeatReleaseRate, which span the rows before and
         ' after. It is Shared, so the latest instance sets it for all. Example: 1000 samples per
         ' revolution give 0.72.
-        Debug.WriteLine("PPR: " & Me.Encoder.PulsesPerRevolution.ToString & " Delta CA: " & Me.deltaCAngle.ToString("F2"))
+        Debug.WriteLine("PPR: " & Me.Encoder.PulsesPerRevolution.ToString & " Delta CA: " & deltaCAngle.ToString("F2"))
 
         'provide cycle separaation and time based related stuff
         FormatDataIntoCycles()
@@ -354,9 +353,6 @@ Public Structure CombustionData
 
         Debug.WriteLine("start of splitting number of sample: {0}", interlacedArray.Count)
 
-        Dim iLength As Integer = 0
-        Dim pLength As Integer = 0
-
         Dim pressure1Array As New List(Of Double)
         Dim pressure2Array As New List(Of Double)
         Dim pressure3Array As New List(Of Double)
@@ -369,7 +365,6 @@ Public Structure CombustionData
         MaxDataCount.Clear()
         Debug.WriteLine("number of column to split: {0}", Me.numberOfColumn)
 
-        Dim indexPulseWindow As Integer
         Dim lastIndexPosition As Integer
         Dim dataCountSinceIndex As Integer
         Dim firstClockCount As Double
@@ -427,7 +422,6 @@ Public Structure CombustionData
             Next
         End If
 
-        indexPulseWindow = Me.Encoder.PulsesWithinIndexPulse * 5
         ' Starting 200 back lets an index from sample 1 onward count. A FirstIndexCount of 0 means
         ' no index has been seen yet.
         lastIndexPosition = -200
@@ -914,7 +908,6 @@ Public Structure CombustionData
     ''' Running sum of heat release. Example: sum 10, rate 5 and step 0.72 give 13.6.
     ''' </summary>
     Public Function MassFactionBurn(_SumHR As Double, _HRR As Double, _dCA As Double) As Double
-        Dim MCumulative As Boolean = True
         Return _SumHR + _HRR * _dCA
     End Function
 
@@ -926,7 +919,7 @@ Public Structure CombustionData
 
         '   Find I.M.E.P of one Cycle
         Dim sumOfTotalWork As Double = 0.0
-        For t4 = 0 To CInt(cycle.DataRows.Count - 2)
+        For t4 = 0 To cycle.DataRows.Count - 2
 
             sumOfTotalWork = sumOfTotalWork + 0.5 * (cycle.DataRows(t4 + 1).Pressure1 + cycle.DataRows(t4).Pressure1) * (cycle.DataRows(t4 + 1).Volume - cycle.DataRows(t4).Volume)
         Next
@@ -1059,12 +1052,10 @@ Public Structure CombustionData
         ' with the caller's cycle, so rows change there too. MinHeat, MaxHeat and the ignition
         ' angles are set only on the returned copy.
         Dim Cbdc As Double = 1000   'volume
-        Dim TtempBurn As Double     ' combustion temperature and mfb
         Dim MassFactionBurned As Double = 0    ' combustion temperature and mfb
         Dim Pbdc As Double = 0.0      'Pressure in
         Dim Tbdc As Double = 0.0    'Intake temp. in kelvin        
-        Dim Tb, Tc, Tnow As Double
-        Dim Pb, Pc, Pnow As Double
+        Dim Pnow As Double
         Dim i As Integer
         Dim LastData As Integer
         Dim Count As Integer
@@ -1083,9 +1074,7 @@ Public Structure CombustionData
             ' or burn fraction. Example: 2000 expected rows need a last row index above 1800.
             For i = 0 To LastData
 
-                Dim _dataRow As DataRow
-                _dataRow = New DataRow
-                _dataRow = TemporaryCycle.DataRows(i)
+                Dim _dataRow As DataRow = TemporaryCycle.DataRows(i)
 
                 ' The volume at 180 degrees is taken as bottom dead centre and stored on the form
                 ' for the formulas below.
@@ -1109,14 +1098,14 @@ Public Structure CombustionData
                     ' of 8 with Np 1.22 gives Pin·12.6.
                     _dataRow.CompressionPressure = FormCombustionAnalysis.Pin * ((FormCombustionAnalysis.VBDC / TemporaryCycle.DataRows(i).Volume) ^ Np)
 
-                    _dataRow.RateOfPressureRise = TemporaryCycle.DataRows(i).PressureRise / Me.deltaCAngle
+                    _dataRow.RateOfPressureRise = TemporaryCycle.DataRows(i).PressureRise / deltaCAngle
 
                     ' Intake temperature plus the ratio pV/(VBDC·Pin) scaled by the intake
                     ' temperature; Pin is a divisor here.
                     _dataRow.CombustionTemperature = CombustionData.IntakeTemperature + TemporaryCycle.DataRows(i).Pressure1 * TemporaryCycle.DataRows(i).Volume * (IntakeTemperature / (FormCombustionAnalysis.VBDC * FormCombustionAnalysis.Pin))
 
-                    _dataRow.HeatReleaseRate = HeatReleaseRate(Pbdc, Pnow, TemporaryCycle.DataRows(i).Pressure1, TemporaryCycle.DataRows(i).CrankAngle, Me.deltaCAngle)
-                    _dataRow.BurnFraction = MassFactionBurn(MassFactionBurned, _dataRow.HeatReleaseRate, Me.deltaCAngle)
+                    _dataRow.HeatReleaseRate = HeatReleaseRate(Pbdc, Pnow, TemporaryCycle.DataRows(i).Pressure1, TemporaryCycle.DataRows(i).CrankAngle, deltaCAngle)
+                    _dataRow.BurnFraction = MassFactionBurn(MassFactionBurned, _dataRow.HeatReleaseRate, deltaCAngle)
 
                     MassFactionBurned = _dataRow.BurnFraction
                     Tbdc = _dataRow.CombustionTemperature
@@ -1134,7 +1123,7 @@ Public Structure CombustionData
                 ' those stop updating, so the base stays at the last row of the compression
                 ' window.
                 If TemporaryCycle.DataRows(i).CrankAngle > 530 Then
-                    _dataRow.CombustionTemperature = CombustionTemp(Tbdc, Pbdc, TemporaryCycle.DataRows(i).Pressure1, TemporaryCycle.DataRows(i).CrankAngle, Me.deltaCAngle)
+                    _dataRow.CombustionTemperature = CombustionTemp(Tbdc, Pbdc, TemporaryCycle.DataRows(i).Pressure1, TemporaryCycle.DataRows(i).CrankAngle, deltaCAngle)
                 End If
 
                 TemporaryCycle.DataRows(i) = _dataRow
@@ -1150,9 +1139,7 @@ Public Structure CombustionData
 
             For i = 0 To LastData
 
-                Dim _dataRow As DataRow
-                _dataRow = New DataRow
-                _dataRow = TemporaryCycle.DataRows(i)
+                Dim _dataRow As DataRow = TemporaryCycle.DataRows(i)
 
                 ' MinHeat maps to 0 and MaxHeat to 100. Rows before StartOfIgnition are then set
                 ' to 0 and rows after EndOfIgnition to 100.
@@ -1200,29 +1187,27 @@ Public Structure CombustionData
     End Function
 
     Private Shared Sub SetStructValue(ByRef _datarow As DataRow, fieldName As String, newFieldValue As Double)
-        ' DataRow is a structure, so the change is made on a copy and written back through ByRef.
-        Dim myDataRow As DataRow = _datarow
+        ' DataRow is a structure, so the change reaches the caller's row through ByRef.
         If "Pressure1" = fieldName Then
-            myDataRow.Pressure1 = newFieldValue
+            _datarow.Pressure1 = newFieldValue
         End If
         If "Pressure2" = fieldName Then
-            myDataRow.Pressure2 = newFieldValue
+            _datarow.Pressure2 = newFieldValue
         End If
         If "Pressure3" = fieldName Then
-            myDataRow.Pressure3 = newFieldValue
+            _datarow.Pressure3 = newFieldValue
         End If
 
 
         If "CombustionTemperature" = fieldName Then
-            myDataRow.CombustionTemperature = newFieldValue
+            _datarow.CombustionTemperature = newFieldValue
         End If
         If "BurnFraction" = fieldName Then
-            myDataRow.BurnFraction = newFieldValue
+            _datarow.BurnFraction = newFieldValue
         End If
         If "HeatReleaseRate" = fieldName Then
-            myDataRow.HeatReleaseRate = newFieldValue
+            _datarow.HeatReleaseRate = newFieldValue
         End If
-        _datarow = myDataRow
     End Sub
 
     Public Function DataColumnInCycle(dataColum As DataColumn, ByRef cycle As Cycle) As List(Of Double)

@@ -85,8 +85,8 @@ Partial Public Class FormCombustionAnalysis
                 'change range
                 If My.Computer.Keyboard.CtrlKeyDown Then
                     'change zoom range
-                    If CInt(TotalScaleRange - 100) > 50 Then
-                        TotalScaleRange = CInt(TotalScaleRange - 100)
+                    If TotalScaleRange - 100 > 50 Then
+                        TotalScaleRange = TotalScaleRange - 100
                         .Maximum -= 100
                     End If
 
@@ -115,8 +115,8 @@ Partial Public Class FormCombustionAnalysis
                 If My.Computer.Keyboard.CtrlKeyDown Then
                     ' Ctrl+wheel down widens the window by 100 samples, but only while it stays
                     ' narrower than 10000.
-                    If CInt(TotalScaleRange + 100) < 10000 Then
-                        TotalScaleRange = CInt(TotalScaleRange + 100)
+                    If TotalScaleRange + 100 < 10000 Then
+                        TotalScaleRange = TotalScaleRange + 100
                         .Maximum += 100
                     End If
 
@@ -155,7 +155,7 @@ Partial Public Class FormCombustionAnalysis
 
         If CInt(TBStartCyc.Text) > max Then
             TBStartCyc.Text = max.ToString
-            ChartStartCycle = CInt(max.ToString)
+            ChartStartCycle = max
         End If
         TrackStart.Maximum = max
         UpdateGraphData(FormCombustionAnalysis.Graphs.PressureVsCrankAngle)
@@ -181,7 +181,7 @@ Partial Public Class FormCombustionAnalysis
 
         If CInt(TBStartCyc.Text) > max Then
             TBStartCyc.Text = max.ToString
-            ChartStartCycle = CInt(max.ToString)
+            ChartStartCycle = max
         End If
         TrackStart.Maximum = max
         UpdateGraphData(FormCombustionAnalysis.Graphs.PressureVsCrankAngle)

@@ -454,9 +454,7 @@ Partial Public Class FormCombustionAnalysis
 #Region "spliter tween"
 
 
-    Private Sub SplitContainerUpDown_DoubleClick(ByVal sender As SplitContainer, ByVal e As System.EventArgs) Handles SplitContainerUpDown.DoubleClick
-        Dim container As SplitContainer = DirectCast(sender, SplitContainer)
-
+    Private Sub SplitContainerUpDown_DoubleClick(ByVal container As SplitContainer, ByVal e As System.EventArgs) Handles SplitContainerUpDown.DoubleClick
         ' Taking height 400 as an example: a splitter above 350 collapses the lower panel, one
         ' below 380 from the top expands it, and between the two nothing happens.
         If container.SplitterDistance < container.Height - 50 Then
@@ -470,12 +468,11 @@ Partial Public Class FormCombustionAnalysis
 
     End Sub
 
-    Private Sub SplitContainerUpDown_SplitterMoved(ByVal sender As SplitContainer, ByVal e As SplitterEventArgs) Handles SplitContainerUpDown.SplitterMoved
+    Private Sub SplitContainerUpDown_SplitterMoved(ByVal container As SplitContainer, ByVal e As SplitterEventArgs) Handles SplitContainerUpDown.SplitterMoved
         If Not Visible Then
             Return
         End If
 
-        Dim container As SplitContainer = CType(sender, SplitContainer)
         ' SplitterWidth doubles as state: showSplitPanel2 sets 9 when collapsed and 4 when shown.
         ' Dragging up opens a collapsed panel; dragging into the bottom fifth collapses an open
         ' one.

@@ -111,7 +111,7 @@ Partial Public Class FormCombustionAnalysis
         Fact = 2.0
         Facta = 2.0
         Pin = 1.0
-        TBPin.Text = CStr(1)
+        TBPin.Text = "1"
 
         FormView.PopulateList()
 
@@ -154,7 +154,6 @@ Partial Public Class FormCombustionAnalysis
         If (ApplicationDeployment.IsNetworkDeployed) Then
             Dim ver As Version = ApplicationDeployment.CurrentDeployment.CurrentVersion
             ToolStripStatusLabelVersion.Text = "V" & ver.Major & "." & ver.Minor & "." & ver.Revision
-            ver = Nothing
         End If
 
         ' AppSettings values are strings compared with 0, so a missing key (Nothing) counts as 0
@@ -337,7 +336,7 @@ Partial Public Class FormCombustionAnalysis
                     If IsTimeBased Then
                         .ScanChannel.Samples = TimeSampleSize
                         .ConvertClock.Source = SignalDrop.SigInternalClock
-                        .ConvertClock.Rate = CDbl(TimeSampleRate)
+                        .ConvertClock.Rate = TimeSampleRate
                         .ScanChannel.ChannelCount = TimeBasedNumberOfChannel
                     Else
                         ' Sensor 3 forces 4 channels whether or not sensor 2 is enabled. Channels

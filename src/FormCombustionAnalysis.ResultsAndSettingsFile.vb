@@ -39,8 +39,7 @@ Partial Public Class FormCombustionAnalysis
             LabelImep.Text = "IMEP (Bar)"
             TextBoxImep.Text = String.Format("{0:f2}", CombustionData.AveragedCycle.Imep)
         End If
-        Dim trackStartMax As Integer = CombustionData.AllCycles.Count - ChartNumberOfCycle
-        TrackStart.Maximum = trackStartMax
+        TrackStart.Maximum = CombustionData.AllCycles.Count - ChartNumberOfCycle
 
         Debug.WriteLine("finish average")
         Debug.WriteLine("start update graph data")

@@ -559,11 +559,9 @@ Public Class darkChart
         Dim ht As HitTestResult = chart.HitTest(e.X, e.Y)
         Debug.WriteLine("result axis: {0}", ht.Axis)
         If Not ht.Axis Is Nothing Then
-            Dim axis As Charting.Axis = ht.Axis
-
             ' Kept for the dialog's event handlers, which all act on this axis while the modal
             ' dialog is open.
-            axisToUpdateFormat = axis
+            axisToUpdateFormat = ht.Axis
             formatAxis = New FormFormatAxis
             updateFormatAxisForm()
             formatAxis.ShowDialog()
