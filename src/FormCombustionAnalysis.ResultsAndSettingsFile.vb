@@ -187,7 +187,7 @@ Partial Public Class FormCombustionAnalysis
                                 .Series.Add(seriesName)
                                 .Series(.Series.Count - 1).YAxisType = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Axis).Value - 1
 
-                                Dim indexColumn As Double = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Scale).Value
+                                Dim seriesScale As Double = FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Scale).Value
 
                                 Dim x, y As New List(Of Double)
 
@@ -195,7 +195,7 @@ Partial Public Class FormCombustionAnalysis
                                     If CombustionData.IsAverageAvailable Then
                                         x = CombustionData.DataColumnInAveragedCycle(CombustionData.DataColumn.CrankAngle)
                                         For Each value As Double In CombustionData.DataColumnInAveragedCycle(FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Formula).Value)
-                                            y.Add(value / indexColumn)
+                                            y.Add(value / seriesScale)
                                         Next
                                     Else
                                         IsAverageSelected = False
@@ -204,7 +204,7 @@ Partial Public Class FormCombustionAnalysis
                                 Else
                                     x = CombustionData.DataColumnInRange(CombustionData.DataColumn.CrankAngle, New CombustionData.CycleRange With {.Start = firstCycle, .NumberOfCycle = numberOfCycle})
                                     For Each value As Double In CombustionData.DataColumnInRange(FormView.GridView.Rows(i).Cells(GraphView.ColumnHeader.Formula).Value, New CombustionData.CycleRange With {.Start = firstCycle, .NumberOfCycle = numberOfCycle})
-                                        y.Add(value / indexColumn)
+                                        y.Add(value / seriesScale)
                                     Next
                                 End If
 

@@ -31,7 +31,7 @@ Partial Public Class FormCombustionAnalysis
     Private PressureVsVolumeChart As darkChart
     Private RawVsTimeChart As darkChart
 
-    Public VBDC As Double 'Voltage at BDC
+    Public VBDC As Double 'Volume at BDC
     Public Pin As Double 'Intake Preesure
     Public Fact As Double
     Public Facta As Double
