@@ -6,8 +6,6 @@ Imports Automation.BDaq
 Partial Public Class FormCombustionAnalysis
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     ''' <summary>
     ''' One handler serves all four check boxes and tells them apart by control name.
     ''' </summary>
