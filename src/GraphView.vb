@@ -98,17 +98,15 @@ Public Class GraphView
    Private IsRaisingFilterValueChanged As Boolean
 
    Private Sub GridView_CellUpdate(sender As Object, e As DataGridViewCellEventArgs) Handles GridView.CellLeave, GridView.CellEnter, GridView.CellValueChanged
-      Const ColumnAxis = ColumnHeader.Axis
-      Const ColumnFilter = ColumnHeader.Filter
-      If e.ColumnIndex = ColumnFilter Then
+      If e.ColumnIndex = ColumnHeader.Filter Then
          If IsRaisingFilterValueChanged Then Return
          IsRaisingFilterValueChanged = True
          RaiseEvent FilterValueChanged(e.RowIndex, e.ColumnIndex)
          IsRaisingFilterValueChanged = False
-      ElseIf e.ColumnIndex = ColumnAxis Then
+      ElseIf e.ColumnIndex = ColumnHeader.Axis Then
          ' Any axis other than 1 or 2, or text that is not a number, falls back to the primary axis.
-         If Not IsNumeric(GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value) OrElse (GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value <> AxisSecondary) Then
-            GridView.Rows(e.RowIndex).Cells(ColumnAxis).Value = AxisPrimary
+         If Not IsNumeric(GridView.Rows(e.RowIndex).Cells(ColumnHeader.Axis).Value) OrElse (GridView.Rows(e.RowIndex).Cells(ColumnHeader.Axis).Value <> AxisPrimary And GridView.Rows(e.RowIndex).Cells(ColumnHeader.Axis).Value <> AxisSecondary) Then
+            GridView.Rows(e.RowIndex).Cells(ColumnHeader.Axis).Value = AxisPrimary
          End If
       End If
    End Sub
