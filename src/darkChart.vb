@@ -573,9 +573,11 @@ Public Class darkChart
     Private Sub chart_MouseClick(sender As Object, e As MouseEventArgs) Handles chart.MouseClick
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             Dim ht As HitTestResult = chart.HitTest(e.X, e.Y)
-            Dim exportDataMenuItem As New ToolStripMenuItem
-            exportDataMenuItem.Text = "Export graph series data"
-            If chartContextMenuStrip.Items.Count = 0 Then chartContextMenuStrip.Items.Add(exportDataMenuItem)
+            If chartContextMenuStrip.Items.Count = 0 Then
+                Dim exportDataMenuItem As New ToolStripMenuItem
+                exportDataMenuItem.Text = "Export graph series data"
+                chartContextMenuStrip.Items.Add(exportDataMenuItem)
+            End If
             ' The menu is attached only when the right click hits the plotting area.
             If ht.ChartElementType = ChartElementType.PlottingArea Then
                 chart.ContextMenuStrip = chartContextMenuStrip
