@@ -341,12 +341,10 @@ Partial Public Class FormCombustionAnalysis
     Private Sub LoadSavedConfiguration(ByVal filePath As String)
         If File.Exists(filePath) Then
             Dim binaryFormatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim settings As Settings
             ' The file is closed even when it cannot be read as settings.
             Using fileStream As System.IO.Stream = File.OpenRead(filePath)
-                settings = CType(binaryFormatter.Deserialize(fileStream), Settings)
+                ApplicationSettings = CType(binaryFormatter.Deserialize(fileStream), Settings)
             End Using
-            ApplicationSettings = settings
 
             With ApplicationSettings
                 Encoder = .Encoder
