@@ -612,16 +612,16 @@ Partial Public Class FormCombustionAnalysis
                     ElseIf .Cells(GraphView.ColumnHeader.Formula).Value = CombustionData.DataColumn.BurnFraction Then
                         Filter.BurnFraction = filterValue
                     Else
-                        FormView.GridView.Rows.Item(row).Cells(column).Value = 0
+                        FormView.GridView.Rows.Item(row).Cells(column).Value = 0.0
                     End If
                 Else
-                    FormView.GridView.Rows.Item(row).Cells(column).Value = 0
+                    FormView.GridView.Rows.Item(row).Cells(column).Value = 0.0
                 End If
 
             End With
 
         Catch
-            FormView.GridView.Rows.Item(row).Cells(column).Value = 0
+            FormView.GridView.Rows.Item(row).Cells(column).Value = 0.0
         End Try
 
     End Sub

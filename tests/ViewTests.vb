@@ -12,6 +12,13 @@ Public Class ViewTests
                    Dim view = CType(Ui.Member(form, "FormView"), GraphView)
                    Dim burnFraction = view.GridView.Rows(8).Cells(4)
 
+                   ' A fraction typed into the grid, as a user types it, commits.
+                   view.GridView.CurrentCell = view.GridView.Rows(0).Cells(4)
+                   view.GridView.BeginEdit(True)
+                   view.GridView.EditingControl.Text = "0.5"
+                   view.GridView.EndEdit()
+                   Assert.Equal(0.5, form.Filter.Pressure1)
+
                    burnFraction.Value = "0.5"
                    Assert.Equal(0.5, form.Filter.BurnFraction)
                    For Each entry As String In {"1.5", "0", "-0.2", "abc"}
